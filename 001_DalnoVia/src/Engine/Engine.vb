@@ -1,0 +1,381 @@
+Namespace Engine
+Module Engine
+
+    Private mastertimer As New Multimedia.Timer With {.Period = 1, .Resolution = 1, .Mode = Multimedia.TimerMode.Periodic}
+
+    'Storing upcoming events
+    Private NextActions As New List(Of DelayedAction)
+    Private PlannedFlagRaises As New List(Of DelayedFlagRaise)
+    Private NextCustomEvents As New List(Of DelayedCustomEvent)
+
+#Region "Events"
+    '======================================================================================================================================================
+    'Events raised by the engine
+    '======================================================================================================================================================
+    Event RefreshInterface(time As ULong) 'Used to build the timeline view
+    Event Benchmark(time As Integer)
+    Event EventPreloaded(Evt As Evt, timebase As ULong) 'Sent when an event is preloading (even if it does cost 0ms)
+    Event EventPlaying(Evt As EventPlayingInstance, timebase As ULong)
+    Event EventFinished(Evt As EventPlayingInstance, timebase As ULong) 'Not sent by terminating instance of event when looping
+    Event Event0(returnvalue As Object)
+    Event Event1(returnvalue As Object)
+    Event Event2(returnvalue As Object)
+    Event Event3(returnvalue As Object)
+    Event Event4(returnvalue As Object)
+    Event Event5(returnvalue As Object)
+    Event Event6(returnvalue As Object)
+    Event Event7(returnvalue As Object)
+    Event Event8(returnvalue As Object)
+    Event Event9(returnvalue As Object)
+
+#End Region
+
+#Region "RegEngineClock"
+    '======================================================================================================================================================
+    'Regulator to make sure the timer runs at a constant interval.
+    '======================================================================================================================================================
+    Private mastercounter As ULong = 0
+    Private regulatorcounter As Integer = 0
+    Private regulatortoapply As Integer = 0
+    Private regulator As New Stopwatch
+    ''' <summary>
+    ''' Turning regulation back on resumes the stopwatch without resetting its elapsed time.
+    ''' </summary>
+    Public Property AutoRegulate As Boolean
+        Get
+            Return regulator.IsRunning
+        End Get
+        Set(value As Boolean)
+            If value Then
+                regulator.Start()
+            Else
+                regulator.Stop()
+            End If
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' This is a tick count since start, one per millisecond when regulated, not wall-clock time.
+    ''' </summary>
+    Public ReadOnly Property WhatTimeIsIt As ULong
+        Get
+            Return mastercounter
+        End Get
+    End Property
+
+    Private initialized As Boolean = False
+    Sub Initialize()
+        ' Calling this again must not attach a second set of handlers, which would double every
+        ' tick.
+        If initialized Then Exit Sub
+        initialized = True
+        AddHandler mastertimer.Tick, AddressOf Tick
+        regulator.Start()
+        mastertimer.Start()
+        AddHandler EventFinished, AddressOf ManageEventLoops
+    End Sub
+
+    Private Sub Tick()
+        If AutoRegulate Then
+            'Used to regulate the timer to make sure it runs one bip a millisec
+            regulatorcounter += 1
+            If regulator.ElapsedMilliseconds >= 1000 Then
+                regulator.Restart()
+                RaiseEvent Benchmark(regulatorcounter)
+                ' Correction for the next second, as extra or missing ticks. Example: 995 ticks
+                ' counted gives +5, and 1004 gives -4.
+                regulatortoapply = 1000 - regulatorcounter
+                regulatorcounter = 0
+            End If
+
+            ' This exit also skips EngineTick, so the tick that detects the dropout does not
+            ' advance the clock.
+            If Math.Abs(regulatortoapply) > 10 Then 'Ignore changes > 10 ms wich mean a pause
+                Debug.WriteLine("Engine Error : Huge dropout (benchmark " & (1000 + regulatortoapply) & " ticks /s)")
+                regulatortoapply = 0
+                Exit Sub
+            ElseIf regulatortoapply < 0 AndAlso (regulatorcounter * Math.Abs(regulatortoapply)) Mod 1000 = 0 Then
+                'Skip the tick
+                Exit Sub
+            ElseIf regulatortoapply > 0 AndAlso (regulatorcounter * Math.Abs(regulatortoapply)) Mod 1000 = 0 Then
+                ' This tick advances the clock twice, here and again below. For +5 this happens
+                ' every 200th tick, so five extra milliseconds per second.
+                EngineTick()
+            End If
+        End If
+        EngineTick()
+    End Sub
+
+    Public Sub EngineTick() 'If timer is manual, run this at 1ms interval
+        mastercounter += 1
+
+        'Run actions
+        If NextActions.Count > 0 Then
+            ' The RunXxxIn methods keep each queue sorted by RunAfter, so only the head is
+            ' checked. At most one item per queue fires per tick, so items due at the same
+            ' millisecond fire on successive ticks.
+            If mastercounter >= NextActions(0).RunAfter Then
+                ' ChangeType returns Object, so Play is resolved late-bound at run time.
+                Convert.ChangeType(NextActions(0).Action, NextActions(0).Action.GetType).Play()
+                NextActions.RemoveAt(0)
+            End If
+        End If
+
+        'Run custom events
+        If NextCustomEvents.Count > 0 Then
+            If mastercounter >= NextCustomEvents(0).RunAfter Then
+                Select Case NextCustomEvents(0).EventNumber
+                    Case 0
+                        RaiseEvent Event0(NextCustomEvents(0).ReturnObject)
+                    Case 1
+                        RaiseEvent Event1(NextCustomEvents(0).ReturnObject)
+                    Case 2
+                        RaiseEvent Event2(NextCustomEvents(0).ReturnObject)
+                    Case 3
+                        RaiseEvent Event3(NextCustomEvents(0).ReturnObject)
+                    Case 4
+                        RaiseEvent Event4(NextCustomEvents(0).ReturnObject)
+                    Case 5
+                        RaiseEvent Event5(NextCustomEvents(0).ReturnObject)
+                    Case 6
+                        RaiseEvent Event6(NextCustomEvents(0).ReturnObject)
+                    Case 7
+                        RaiseEvent Event7(NextCustomEvents(0).ReturnObject)
+                    Case 8
+                        RaiseEvent Event8(NextCustomEvents(0).ReturnObject)
+                    Case 9
+                        RaiseEvent Event9(NextCustomEvents(0).ReturnObject)
+                End Select
+                NextCustomEvents.RemoveAt(0)
+            End If
+        End If
+
+        'Run flag raisings
+        If PlannedFlagRaises.Count > 0 Then
+            If mastercounter >= PlannedFlagRaises(0).RunAfter Then
+                Select Case PlannedFlagRaises(0).Flag
+                    ' Only the EventFinished flag does anything. Its ReturnObject must be an
+                    ' EventPlayingInstance, or DirectCast throws.
+                    Case Flags.EventFinished : Dim c = DirectCast(PlannedFlagRaises(0).ReturnObject, EventPlayingInstance) : c.Evt.PlayEnd(c)
+                    Case Else : Exit Select
+                End Select
+                PlannedFlagRaises.RemoveAt(0)
+            End If
+        End If
+
+        If mastercounter Mod My.Settings.InterfaceRefreshInterval = 0 Then
+            ' This runs on a pool thread. The list is cleared only after the RefreshInterface
+            ' handlers return, so each finished instance is reported until the next refresh.
+            Task.Run(Sub()
+                         RaiseEvent RefreshInterface(mastercounter)
+                         JustFinishedEvents.Clear()
+                     End Sub)
+        End If
+
+    End Sub
+
+    Public Sub RunActionIn(action As Actions.Action, delaytime As ULong, Optional timebase As ULong = 0)
+        ' A timebase of 0 means now, so an absolute timebase of 0 cannot be requested.
+        If timebase = 0 Then timebase = mastercounter
+        ' Example: timebase 1000 and delay 250 give RunAfter 1250.
+        Dim a As New DelayedAction(action, delaytime + timebase)
+
+        If NextActions.Count = 0 Then
+            NextActions.Add(a)
+        Else
+            For Each queuedaction In NextActions
+                ' Strictly greater keeps items due at the same time in the order they were added.
+                If queuedaction.RunAfter > a.RunAfter Then
+                    ' Exiting right after Insert matters, because carrying on with the For Each
+                    ' over a changed list throws.
+                    NextActions.Insert(NextActions.IndexOf(queuedaction), a)
+                    Exit Sub
+                End If
+            Next
+            NextActions.Add(a)
+        End If
+    End Sub
+
+    Public Sub RaiseCustomEventIn(eventnumber As Integer, returnvalue As Object, delaytime As ULong, Optional timebase As ULong = 0)
+        If timebase = 0 Then timebase = mastercounter
+        ' Numbers outside 0 to 9 are dropped without any error.
+        If eventnumber > 9 Or eventnumber < 0 Then Exit Sub
+
+        Dim a As New DelayedCustomEvent(eventnumber, returnvalue, delaytime + timebase)
+
+        If NextCustomEvents.Count = 0 Then
+            NextCustomEvents.Add(a)
+        Else
+            For Each ev In NextCustomEvents
+                If ev.RunAfter > a.RunAfter Then
+                    NextCustomEvents.Insert(NextCustomEvents.IndexOf(ev), a)
+                    Exit Sub
+                End If
+            Next
+            NextCustomEvents.Add(a)
+        End If
+    End Sub
+
+    Public Sub RaiseFlagIn(flag As Flags, returnvalue As Object, delaytime As ULong, Optional timebase As ULong = 0)
+        If timebase = 0 Then timebase = mastercounter
+        Dim a As New DelayedFlagRaise(flag, returnvalue, delaytime + timebase)
+
+        If PlannedFlagRaises.Count = 0 Then
+            PlannedFlagRaises.Add(a)
+        Else
+            For Each ev In PlannedFlagRaises
+                If ev.RunAfter > a.RunAfter Then
+                    PlannedFlagRaises.Insert(PlannedFlagRaises.IndexOf(ev), a)
+                    Exit Sub
+                End If
+            Next
+            PlannedFlagRaises.Add(a)
+        End If
+
+
+    End Sub
+
+
+#End Region
+
+
+#Region "Engine Query"
+    '======================================================================================================================================================
+    'Functions to query the engine
+    '======================================================================================================================================================
+    Public PlayingEvents As New List(Of EventPlayingInstance)
+    Public PreloadedEvents As New List(Of Evt)
+    Public EventLoopers As New List(Of EventLooper)
+    Public JustFinishedEvents As New List(Of EventPlayingInstance)
+
+    Public Function WhatsHappening() As EngineStatus
+        Dim nes As New EngineStatus
+        nes.TimeOfReport = WhatTimeIsIt
+        ' EventLoopers and JustFinishedEvents are shared by reference, so a later refresh clearing
+        ' JustFinishedEvents empties this report too. Playing events are copied one by one.
+        nes.EventLoopers = EventLoopers
+        For Each eventinstance In PlayingEvents
+            nes.EventsPlaying.Add(eventinstance)
+        Next
+        nes.JustFinishedEvents = JustFinishedEvents
+        Return nes
+    End Function
+
+    Public Function GetLoopStatusForEvent(Evt As EventPlayingInstance) As EventLooper
+        For Each l In EventLoopers
+            ' Matches by reference, not by equality.
+            If l.Instance Is Evt Then Return l
+        Next
+        Return Nothing
+    End Function
+
+    Public Function FindPlayingInstanceOfEvt(Evt As Evt) As EventPlayingInstance
+        For Each n As EventPlayingInstance In PlayingEvents
+            If n.Evt Is Evt Then Return n
+        Next
+        Return Nothing
+    End Function
+
+    Public Function FindPlayingInstanceOfEvt(Evt As Evt, PlayID As Integer) As EventPlayingInstance
+        For Each n As EventPlayingInstance In PlayingEvents
+            If n.Evt Is Evt And n.PlayID = PlayID Then Return n
+        Next
+        Return Nothing
+    End Function
+
+    Public Function HowManyInstancesAreBeingPlayed(Evt As Evt) As Integer
+        Dim i As Integer = 0
+        For Each n As EventPlayingInstance In PlayingEvents
+            If n.Evt Is Evt Then i += 1
+        Next
+        Return i
+    End Function
+#End Region
+
+#Region "Evt and Action functions : Back from instances and events"
+    Public Sub EventPreloaded_Back(Evt As Evt, timebase As ULong)
+        PreloadedEvents.Add(Evt)
+        RaiseEvent EventPreloaded(Evt, timebase)
+    End Sub
+
+    Public Sub EventPlaying_Back(EventInstance As EventPlayingInstance, timebase As ULong)
+        PreloadedEvents.Remove(EventInstance.Evt)
+        PlayingEvents.Add(EventInstance)
+        RaiseEvent EventPlaying(EventInstance, timebase)
+    End Sub
+
+    Public Sub EventFinished_Back(EventInstance As EventPlayingInstance, timebase As ULong)
+        PlayingEvents.Remove(EventInstance)
+        JustFinishedEvents.Add(EventInstance)
+        RaiseEvent EventFinished(EventInstance, timebase)
+    End Sub
+
+    Public Sub ActionPreloaded_Back(act As Actions.Action, timebase As ULong)
+
+    End Sub
+
+    Public Sub ActionPlaying_Back(act As Actions.Action, timebase As ULong)
+
+    End Sub
+
+    Public Sub ActionFinished_Back(act As Actions.Action, timebase As ULong)
+
+    End Sub
+
+    ''' <summary>
+    ''' Handles EventFinished. The replay passes IgnoreLoops, so it does not create a second looper
+    ''' for the same event.
+    ''' </summary>
+    Sub ManageEventLoops(EPI As EventPlayingInstance, timebase As ULong)
+        Dim l = GetLoopStatusForEvent(EPI)
+        If l Is Nothing Then Exit Sub
+        Dim a = l.NextLoop
+        If a = True Then
+            Play(EPI.Evt, True)
+        Else
+            l.Terminate()
+        End If
+    End Sub
+#End Region
+
+#Region "Evt and Action functions : Preload, play, etc"
+    Public Sub Preload(Evt As Evt)
+        Task.Run(Sub() Evt.Preload())
+    End Sub
+
+    Public Sub Play(Evt As Evt, Optional IgnoreLoops As Boolean = False, Optional EventLooper As EventLooper = Nothing)
+        ' Preload only starts a task, so Play does not wait for preloading to finish.
+        If Not PreloadedEvents.Contains(Evt) Then Preload(Evt)
+        ' Only finite loop options get a looper. NeverLoop and InfiniteLoop need no counting.
+        If Not IgnoreLoops And Evt.LoopEvent <> EventLoopOptions.NeverLoop And Evt.LoopEvent <> EventLoopOptions.InfiniteLoop Then
+            EventLooper = New EventLooper(Evt, Evt.LoopEvent, WhatTimeIsIt) : EventLoopers.Add(EventLooper)
+        End If
+        Task.Run(Sub()
+                     Dim playinginstance = Evt.Play
+                     ' Instance is set only after Evt.Play returns on the pool thread. Until then
+                     ' GetLoopStatusForEvent cannot find this looper.
+                     If EventLooper IsNot Nothing Then EventLooper.Instance = playinginstance
+                 End Sub)
+    End Sub
+
+    Public Sub PauseAll()
+
+    End Sub
+
+    Public Sub RearmEvent()
+
+    End Sub
+
+    Public Sub Panic()
+
+    End Sub
+
+    Public Sub EndEvent()
+
+    End Sub
+
+#End Region
+
+End Module
+
+End Namespace

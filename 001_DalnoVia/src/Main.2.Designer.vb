@@ -1,0 +1,56 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ProjectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReopenLastProjectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QuitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EventToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveUpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveDownToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DuplicateEventToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DefineAsNextLineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RemainingScreenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FixRibbonHeightToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowThousandthsOfSecondToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FullScreenToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WebsiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DevicesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AudioDevicesToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VideoPlayersToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditActionToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents editmodebtn As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents status As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EventsListsToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewToolStripMenuItem1 As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RenameToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AudioInputToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AudioRecordersToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VideoInputsToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MIDIPlayersToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MIDIInputsToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VideoRecordersToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MIDIRecordersToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OSCPlayerToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DMXPlayersToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HTTPDevicesToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MIDIOSCMapToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+End Class

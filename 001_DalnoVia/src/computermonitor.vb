@@ -1,0 +1,13 @@
+Public Class computermonitor
+
+    Private cpuCounter As New System.Diagnostics.PerformanceCounter()
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        ' Used RAM as whole percent: 16 GB total, 4 GB free gives 75; first CPU reading is 0.
+        Graph1.AddValue(cpuCounter.NextValue) : Graph2.AddValue(Convert.ToInt32((100 * (My.Computer.Info.TotalPhysicalMemory - My.Computer.Info.AvailablePhysicalMemory)) / My.Computer.Info.TotalPhysicalMemory))
+    End Sub
+
+    Private Sub computermonitor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        cpuCounter.CategoryName = "Processor" : cpuCounter.CounterName = "% Processor Time" : cpuCounter.InstanceName = "_Total"
+
+    End Sub
+End Class
