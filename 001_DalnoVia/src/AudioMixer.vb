@@ -73,7 +73,7 @@ Public Class AudioMixer
             ' Maps the mixer's solo back to its wrapper by reference. Returns Nothing when nothing
             ' is soloed or no strip matches.
             If Mixer.Solo Is Nothing Then Return Nothing
-            For Each Input In Inputs
+            For Each Input As AudioMixerInput In Inputs
                 If Input.NamixInput Is Mixer.Solo Then Return Input
             Next
             Return Nothing
@@ -110,7 +110,7 @@ Public Class AudioMixer
         End With
     End Sub
     Public Sub ConnectInputs() Implements AudioDevice.ConnectInputs
-        For Each Input In Inputs
+        For Each Input As AudioMixerInput In Inputs
             If Input.InputStart = Input.InputEnd Then
                 Reconnect(Input, AudioSetup.GetCSCForInChannel(Me, Input.InputStart))
             Else
@@ -198,7 +198,7 @@ Public Class AudioMixer
         Dim IndexOfFirstInput = Me.Inputs.IndexOf(Inputs(0))
         Dim InputStart = -1
         Dim InputEnd As Integer
-        For Each Input In Inputs
+        For Each Input As AudioMixerInput In Inputs
             If Input.Source IsNot Nothing Then
                 Dim Source = Input.Source
                 If TypeOf Source Is NAudio.Wave.SampleProviders.MeteringSampleProvider Then

@@ -60,10 +60,10 @@ Public Class AudioPlayerUI
             Case AudioPlayer.AudioPlayerModes.MultiInstance
                 Label5.Text =
                       "The AudioPlayer handles multiple Play Audio actions at the same time. All played files are mixed into the same stream before output."
-            Case AudioPlayer.AudioPlayerModes.SingleFileStopOnPlay
+            Case AudioPlayer.AudioPlayerModes.SingleWithStopAtPlay
                 Label5.Text =
                       "The AudioPlayer handles one Play Audio action and allows for another Action to Preload its file. When the second file is played, any file currently playing will be stopped."
-            Case AudioPlayer.AudioPlayerModes.SingleFileStopOnLoad
+            Case AudioPlayer.AudioPlayerModes.SingleWithStopAtLoad
                 Label5.Text =
                       "The AudioPlayer handles one Play Audio. Any other action preloading on this device will stop playback."
         End Select

@@ -294,7 +294,7 @@ Public Class AudioSetupWindow
                         Dim TestedConnection As DeviceConnector.DisplayedConnection = DeviceConnector1.DisplayedConnections(i)
                         If TestedConnection.SourceOutput Is LastCP Then DeviceConnector1.DisplayedConnections.RemoveAt(i)
                     Next
-                    DispObj.Obj.Outputs.Remove(LastCP.dy)
+                    DispObj.Obj.Outputs.Remove(LastCP.ConnectionPoint)
                     DispObj.OutputPoints.Remove(LastCP)
                 End While
                 'Add missing
@@ -323,7 +323,7 @@ Public Class AudioSetupWindow
                         Dim TestedConnection As DeviceConnector.DisplayedConnection = DeviceConnector1.DisplayedConnections(i)
                         If TestedConnection.DestinationInput Is LastCP Then DeviceConnector1.DisplayedConnections.RemoveAt(i)
                     Next
-                    DispObj.Obj.Inputs.Remove(LastCP.dy)
+                    DispObj.Obj.Inputs.Remove(LastCP.ConnectionPoint)
                     DispObj.InputPoints.Remove(LastCP)
                 End While
                 'Add missing
@@ -344,7 +344,7 @@ Public Class AudioSetupWindow
         For Each CD As DeviceConnector.DisplayedConnection In ModificationsNotApplied
             ' Only pending changes are sent, each carrying its added or disconnected status. The
             ' device set is exported in full by ExportToProject.
-            ConnectionsList.Add(New AudioSetup.Connection(CD.SourceOutput.dy, CD.DestinationInput.dy) With {.Status = CD.Status})
+            ConnectionsList.Add(New AudioSetup.Connection(CD.SourceOutput.ConnectionPoint, CD.DestinationInput.ConnectionPoint) With {.Status = CD.Status})
         Next
         MainProject.OpenedProject.AudioSetup.Refresh(DeviceConnector1.ExportToProject, ConnectionsList)
         MsgBox("Modifications applied.", MsgBoxStyle.Information)

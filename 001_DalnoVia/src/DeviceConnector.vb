@@ -304,7 +304,7 @@ Public Class DeviceConnector
         'Delete all connections sheduled
         For Each Device In DisplayedObjects
             Devices.Add(Device.Obj)
-            For Each Input In Device.Obj.Inputs
+            For Each Input As AudioSetup.ConnectionPoint In Device.Obj.Inputs
                 Input.Connections.Clear()
             Next
             For Each Output In Device.Obj.Outputs
@@ -343,7 +343,7 @@ Public Class DeviceConnector
     ''' </summary>
     Public Function GetDirectBackwardDO(DisplayedObject As DisplayedObject) As List(Of DisplayedObject)
         Dim Devices As New List(Of DisplayedObject)
-        For Each Input In DisplayedObject.InputPoints
+        For Each Input As ConnectionPoint In DisplayedObject.InputPoints
             For Each Connection In DisplayedConnections
                 If Connection.DestinationInput Is Input And Not Devices.Contains(Connection.SourceOutput.Obj) Then
                     Devices.Add(Connection.SourceOutput.Obj)

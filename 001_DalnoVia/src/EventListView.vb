@@ -183,7 +183,7 @@ Public Class EventListView
         Const Unset As String = ""
     End Structure
 
-    Public Event SelectedObjectChanged(MultipleSelection As Boolean, EvtList As EvtList, Evt As Evt, Action As System.Action)
+    Public Event SelectedObjectChanged(MultipleSelection As Boolean, EvtList As EvtList, Evt As Evt, Action As Actions.Action)
     Public Function GetCorrectColumn(item As ListViewItem, columnname As String) As ListViewItem.ListViewSubItem
         ' No item, or no column matching by text or tag, yields a detached empty subitem instead
         ' of Nothing.
@@ -269,7 +269,7 @@ Public Class EventListView
             End If
         ElseIf Me.SelectedItems.Count = 1 Then
             Dim sitem = Me.SelectedItems(0)
-            If TypeOf sitem.Tag Is Evt Then output = sitem.Tag Else If TypeOf sitem.Tag Is System.Action Then output = sitem.Tag.Parent
+            If TypeOf sitem.Tag Is Evt Then output = sitem.Tag Else If TypeOf sitem.Tag Is Actions.Action Then output = sitem.Tag.Parent
         End If
         Return output
     End Function
@@ -583,18 +583,17 @@ Public Class EventListView
                         Me.editor.Tag = {tobject, tobject.GetType.GetProperty("PreRoll"), sitem}
                     Case "length"
                         If TypeOf tobject Is Evt Then
-                            ' An Evt length is editable only from OnCuePlay upward in the mode
-                            ' enum. An action length is editable only from ActionEnding.Timer
-                            ' upward.
-                            If tobject.LengthMode < Evt.PanelLengthModes.OnCuePlay Then Exit Sub
+                            ' An Evt length is editable only in the fixed modes. An action length
+                            ' is editable only where it is settable (a DelayAction's).
+                            If tobject.LengthMode < Evt.LengthModes.FixedOnly Then Exit Sub
                             Me.editor = New MaskedTextBox : CType(Me.editor, MaskedTextBox).Mask = "00:00:00:00:000"
                             Me.editor.Text = GetTimeAsString(GetTimeAsInteger(sitem.Text), True)
                             AddHandler Me.editor.TextChanged, AddressOf EditionByEditorControl
                             AddHandler Me.editor.KeyDown, AddressOf KeyDownByEditorControl
                             AddHandler Me.editor.LostFocus, AddressOf FocusLeftByEditorControl
                             Me.editor.Tag = {tobject, tobject.GetType.GetProperty("Length"), sitem}
-                        ElseIf TypeOf tobject Is System.Action Then
-                            If tobject.EndType < ActionEnding.Timer Then Exit Sub
+                        ElseIf TypeOf tobject Is Actions.Action Then
+                            If Not TypeOf tobject Is DelayAction Then Exit Sub
                             Me.editor = New MaskedTextBox : CType(Me.editor, MaskedTextBox).Mask = "00:00:00:00:000"
                             Me.editor.Text = GetTimeAsString(GetTimeAsInteger(sitem.Text), True)
                             AddHandler Me.editor.TextChanged, AddressOf EditionByEditorControl

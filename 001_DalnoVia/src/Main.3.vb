@@ -153,7 +153,7 @@ Partial Public Class Main
             Else
                 ' Action-specific commands are enabled only when every selected object is an
                 ' Action.
-                i.Enabled = SelectedNow.Count > 0 AndAlso Utils.IsThisListMadeOnlyOfOneType(SelectedNow) Is GetType(Action)
+                i.Enabled = SelectedNow.Count > 0 AndAlso SelectedNow.All(Function(o) TypeOf o Is Actions.Action)
             End If
         Next
         ' With an empty selection the editor panels already shown stay open.

@@ -48,7 +48,7 @@ Public Class ADFS
     End Sub
 
     Public Sub LoadFromText(values As String())
-        For Each Val In values
+        For Each Val As String In values
             ' Only the first "=" separates name from value and the rest is rejoined, so "a=b=c"
             ' gives name "a" and value "b=c". Lines without "=" are skipped.
             Dim Temp As String() = Val.ToString.Split("=")

@@ -1,7 +1,7 @@
 Imports System.CodeDom.Compiler
 Public Class Ytdl
     Public Const YtdlName As String = "youtube-dl.exe"
-    Dim thread As App
+    Dim thread As System.Threading.Thread
 
     Public Property Url As String = ""
     Public Property Name As String = ""

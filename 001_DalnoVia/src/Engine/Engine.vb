@@ -156,7 +156,7 @@ Module Engine
                 Select Case PlannedFlagRaises(0).Flag
                     ' Only the EventFinished flag does anything. Its ReturnObject must be an
                     ' EventPlayingInstance, or DirectCast throws.
-                    Case Flags.EventFinished : Dim c = DirectCast(PlannedFlagRaises(0).ReturnObject, EventPlayingInstance) : c.Evt.PlayEnd(c)
+                    Case Flags.EndOfEvent : Dim c = DirectCast(PlannedFlagRaises(0).ReturnObject, EventPlayingInstance) : c.Evt.PlayEnd(c)
                     Case Else : Exit Select
                 End Select
                 PlannedFlagRaises.RemoveAt(0)
@@ -347,7 +347,7 @@ Module Engine
         ' Preload only starts a task, so Play does not wait for preloading to finish.
         If Not PreloadedEvents.Contains(Evt) Then Preload(Evt)
         ' Only finite loop options get a looper. NeverLoop and InfiniteLoop need no counting.
-        If Not IgnoreLoops And Evt.LoopEvent <> EventLoopOptions.NeverLoop And Evt.LoopEvent <> EventLoopOptions.InfiniteLoop Then
+        If Not IgnoreLoops And Evt.LoopEvent <> Evt.LoopMode.DontLoop And Evt.LoopEvent <> Evt.LoopMode.LoopInfinite Then
             EventLooper = New EventLooper(Evt, Evt.LoopEvent, WhatTimeIsIt) : EventLoopers.Add(EventLooper)
         End If
         Task.Run(Sub()

@@ -54,6 +54,15 @@ Public Class Evt
 
 
     ''' <summary>
+    ''' Values of <see cref="LoopEvent"/>; any other positive value is a number of loops.
+    ''' </summary>
+    Public Enum LoopMode
+        LoopInfinite = -1
+        DontLoop = 0
+        EndCurrentEventIfLooped = 1
+    End Enum
+
+    ''' <summary>
     ''' Represents the status of a <see cref="Evt"/>.
     ''' </summary>
     Public Enum EventStatus

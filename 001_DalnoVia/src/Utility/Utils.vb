@@ -199,7 +199,7 @@ Module Utils
 
         ' Apart from PreviousActionFinished, the first action in the event has nothing before it,
         ' so it starts at zero plus the requested prerolls.
-        If act.StartPoint = Actions.Action.StartPoints.BeginningOfEvent Or (act.StartPoint <> Actions.Action.StartPoints.PreviousActionFinished AndAlso act.Parent.Actions.IndexOf(act) = 0) Then
+        If act.StartPoint = Actions.Action.StartPoints.BeginningOfEvent Or (act.StartPoint <> Actions.Action.StartPoints.AfterPreviousAction AndAlso act.Parent.Actions.IndexOf(act) = 0) Then
             Return result
         End If
 
@@ -388,8 +388,8 @@ Module Utils
                     prt.SetValue(toobj, frominside)
 
                 ElseIf prt.PropertyType Is GetType(Evt) _
-                    Or prt.PropertyType Is GetType(Action) _
-                    Or prt.PropertyType.IsSubclassOf(GetType(Action)) _
+                    Or prt.PropertyType Is GetType(Actions.Action) _
+                    Or prt.PropertyType.IsSubclassOf(GetType(Actions.Action)) _
                     Or prt.PropertyType Is GetType(Cue) Then
                     If prt.GetValue(fromobj) IsNot Nothing Then
                         ' GetValue returns Object, so the Clone overload is chosen at run time

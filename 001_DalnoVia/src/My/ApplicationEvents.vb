@@ -1,0 +1,10 @@
+Namespace My
+    Partial Friend Class MyApplication
+
+        Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
+            SoftwareEnvironment.InitializeEnvironment()
+            SoftwareEnvironment.Boot()
+        End Sub
+
+    End Class
+End Namespace
