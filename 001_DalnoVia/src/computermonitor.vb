@@ -1,4 +1,5 @@
 Public Class computermonitor
+    Implements InterfaceSystem.IInterfaceSystemComponent
 
     Private cpuCounter As New System.Diagnostics.PerformanceCounter()
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
@@ -9,5 +10,13 @@ Public Class computermonitor
     Private Sub computermonitor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cpuCounter.CategoryName = "Processor" : cpuCounter.CounterName = "% Processor Time" : cpuCounter.InstanceName = "_Total"
 
+    End Sub
+    Public ReadOnly Property ReceiveLiveInterfaceUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveLiveInterfaceUpdates
+    Public ReadOnly Property ReceiveModificationsUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveModificationsUpdates
+
+    Public Sub RefreshLiveInterface(Status As Engine.EngineStatus) Implements InterfaceSystem.IInterfaceSystemComponent.RefreshLiveInterface
+    End Sub
+
+    Public Sub ModificationDone(Modification As Editor.Modifications.Modification) Implements InterfaceSystem.IInterfaceSystemComponent.ModificationDone
     End Sub
 End Class

@@ -2,6 +2,7 @@ Imports System.IO
 Imports DalnoVia.Utility
 
 Public Class mediamanager
+    Implements InterfaceSystem.IInterfaceSystemComponent
     Dim OperationDisplayer As operationprogress
 
     Private Sub mediamanager_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -427,5 +428,13 @@ Public Class mediamanager
 
             RefreshList()
         End If
+    End Sub
+    Public ReadOnly Property ReceiveLiveInterfaceUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveLiveInterfaceUpdates
+    Public ReadOnly Property ReceiveModificationsUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveModificationsUpdates
+
+    Public Sub RefreshLiveInterface(Status As Engine.EngineStatus) Implements InterfaceSystem.IInterfaceSystemComponent.RefreshLiveInterface
+    End Sub
+
+    Public Sub ModificationDone(Modification As Editor.Modifications.Modification) Implements InterfaceSystem.IInterfaceSystemComponent.ModificationDone
     End Sub
 End Class

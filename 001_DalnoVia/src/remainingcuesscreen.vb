@@ -1,4 +1,5 @@
 Public Class remainingcuesscreen
+    Implements InterfaceSystem.IInterfaceSystemComponent
     Dim currentevent As Engine.Evt = Nothing
     Public WriteOnly Property Evt As Engine.Evt
         Set(value As Engine.Evt)
@@ -54,5 +55,15 @@ Public Class remainingcuesscreen
         ' 340 is the fixed width of the time column; the name column takes the rest of the form
         ' width less 30.
         ListView1.Columns(0).Width = Me.Width - 340 - 30
+    End Sub
+    Public ReadOnly Property ReceiveLiveInterfaceUpdates As Boolean = True Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveLiveInterfaceUpdates
+    Public ReadOnly Property ReceiveModificationsUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveModificationsUpdates
+
+    Public Sub RefreshLiveInterface(Status As Engine.EngineStatus) Implements InterfaceSystem.IInterfaceSystemComponent.RefreshLiveInterface
+        If Status.EventsPlaying.Count > 0 Then Evt = Status.EventsPlaying(0).Evt
+        RightNow = Status.TimeOfReport
+    End Sub
+
+    Public Sub ModificationDone(Modification As Editor.Modifications.Modification) Implements InterfaceSystem.IInterfaceSystemComponent.ModificationDone
     End Sub
 End Class

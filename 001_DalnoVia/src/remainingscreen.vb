@@ -1,4 +1,5 @@
 Public Class remainingscreen
+    Implements InterfaceSystem.IInterfaceSystemComponent
 
 
     Private Sub remainingscreen_Resize(sender As Object, e As EventArgs) Handles Me.Resize
@@ -23,5 +24,14 @@ Public Class remainingscreen
     Private Sub Label1_TextChanged(sender As Object, e As EventArgs) Handles Label1.TextChanged
         ' Repaint at once so each new value shows without waiting.
         Me.Refresh()
+    End Sub
+    Public ReadOnly Property ReceiveLiveInterfaceUpdates As Boolean = True Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveLiveInterfaceUpdates
+    Public ReadOnly Property ReceiveModificationsUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveModificationsUpdates
+
+    Public Sub RefreshLiveInterface(Status As Engine.EngineStatus) Implements InterfaceSystem.IInterfaceSystemComponent.RefreshLiveInterface
+        Label1.Text = InterfaceSystem.InterfaceSystem.GenerateGlobalStatus(Status.TimeOfReport)
+    End Sub
+
+    Public Sub ModificationDone(Modification As Editor.Modifications.Modification) Implements InterfaceSystem.IInterfaceSystemComponent.ModificationDone
     End Sub
 End Class

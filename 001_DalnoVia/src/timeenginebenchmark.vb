@@ -1,4 +1,5 @@
 Public Class timeenginebenchmark
+    Implements InterfaceSystem.IInterfaceSystemComponent
 
     Dim recentvalues As New List(Of Integer)
     Dim scalestartat As Integer = 950
@@ -35,5 +36,13 @@ Public Class timeenginebenchmark
     Private Sub timeenginebenchmark_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Detach on close, or later Benchmark events would still call this form.
         RemoveHandler Engine.Engine.Benchmark, AddressOf Bench
+    End Sub
+    Public ReadOnly Property ReceiveLiveInterfaceUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveLiveInterfaceUpdates
+    Public ReadOnly Property ReceiveModificationsUpdates As Boolean = False Implements InterfaceSystem.IInterfaceSystemComponent.ReceiveModificationsUpdates
+
+    Public Sub RefreshLiveInterface(Status As Engine.EngineStatus) Implements InterfaceSystem.IInterfaceSystemComponent.RefreshLiveInterface
+    End Sub
+
+    Public Sub ModificationDone(Modification As Editor.Modifications.Modification) Implements InterfaceSystem.IInterfaceSystemComponent.ModificationDone
     End Sub
 End Class

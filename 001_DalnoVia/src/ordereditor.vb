@@ -1,0 +1,65 @@
+Imports DalnoVia.Engine
+
+''' <summary>
+''' Reorders event lists or events, shown by name. InitialList gives the same objects in the new
+''' order after OK, the original list otherwise.
+''' </summary>
+Public Class ordereditor
+    Inherits Form
+
+    Private ReadOnly Original As IList
+    Private ReadOnly Items As New ListBox With {.Dock = DockStyle.Fill, .DisplayMember = "Name"}
+    Private ReadOnly Buttons As New FlowLayoutPanel With {.Dock = DockStyle.Right, .FlowDirection = FlowDirection.TopDown, .Width = 110}
+
+    Public Sub New(list As List(Of EvtList))
+        Me.New(CType(list, IList))
+    End Sub
+
+    Public Sub New(list As List(Of Evt))
+        Me.New(CType(list, IList))
+    End Sub
+
+    Private Sub New(list As IList)
+        Original = list
+        Text = "Order editor"
+        Size = New Size(450, 400)
+        Controls.Add(Items)
+        Controls.Add(Buttons)
+        For Each o In list
+            Items.Items.Add(o)
+        Next
+        For Each c In {"Up", "Down", "OK", "Cancel"}
+            Dim b As New Button With {.Text = c, .Width = 100}
+            AddHandler b.Click, AddressOf Command
+            Buttons.Controls.Add(b)
+        Next
+    End Sub
+
+    Public ReadOnly Property InitialList As Object
+        Get
+            If DialogResult <> DialogResult.OK Then Return Original
+            Dim result As IList = Activator.CreateInstance(Original.GetType)
+            For Each o In Items.Items
+                result.Add(o)
+            Next
+            Return result
+        End Get
+    End Property
+
+    Private Sub Command(sender As Object, e As EventArgs)
+        Dim i = Items.SelectedIndex
+        Select Case sender.Text
+            Case "OK"
+                DialogResult = DialogResult.OK
+            Case "Cancel"
+                DialogResult = DialogResult.Cancel
+            Case Else
+                Dim j = If(sender.Text = "Up", i - 1, i + 1)
+                If i < 0 OrElse j < 0 OrElse j >= Items.Items.Count Then Exit Sub
+                Dim item = Items.Items(i)
+                Items.Items.RemoveAt(i)
+                Items.Items.Insert(j, item)
+                Items.SelectedIndex = j
+        End Select
+    End Sub
+End Class

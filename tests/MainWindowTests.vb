@@ -1,0 +1,13 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class MainWindowTests
+    <Fact>
+    Public Sub TheMainWindowOpensWithItsToolbox()
+        Dim window As New Main
+        window.Show()
+        Application.DoEvents()
+        Assert.Same(window, InterfaceSystem.InterfaceSystem.MainForm)
+        Assert.Contains(window.SplitContainer1.Panel2.Controls.OfType(Of Docker), Function(d) d.Visible)
+        window.Close()
+    End Sub
+End Class
