@@ -423,7 +423,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                 Case ColumnsTypes.ObjName
                     GlobalGfx.DrawString(Obj.Name, IIf(TypeOf Obj Is Evt, EventFont, ActionFont), brushtext, New PointF(TextX, TextY))
                 Case ColumnsTypes.Device
-                    If TypeOf Obj IsNot Evt Then
+                    If TypeOf Obj IsNot Evt AndAlso Obj.GetType.GetProperty("Device") IsNot Nothing Then
                         ' Event rows leave this cell empty, and so does an action without a
                         ' device.
                         If Convert.ChangeType(Obj, Obj.GetType).Device IsNot Nothing Then GlobalGfx.DrawString(Convert.ChangeType(Obj, Obj.GetType).Device.Name, ActionFont, brushtext, New PointF(TextX, TextY))
@@ -601,6 +601,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                     ElseIf IconNumber = 1 Then
                         Engine.Engine.Play(Highlighted, False, Nothing)
                     ElseIf IconNumber = 2 Then
+                        StopEvent(Highlighted)
                     ElseIf IconNumber = 3 Then
                         InterfaceSystem.InterfaceSystem.OpenEditor(Highlighted, "")
                     End If
@@ -608,9 +609,25 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
         ElseIf InterfaceSystem.InterfaceSystem.Mode = InterfaceSystem.InterfaceSystem.InterfaceMode.Live Then
             Select Case Highlighted.GetType
                 Case GetType(Evt)
-
+                    If IconNumber = 0 Then
+                        Engine.Engine.Preload(Highlighted)
+                    ElseIf IconNumber = 1 Then
+                        Engine.Engine.Play(Highlighted, False, Nothing)
+                    ElseIf IconNumber = 2 Then
+                        StopEvent(Highlighted)
+                    End If
             End Select
         End If
+    End Sub
+
+    ''' <summary>Ends the event's playing instances: their actions' PlayEnd, then Evt.PlayEnd.</summary>
+    Private Sub StopEvent(ev As Evt)
+        For Each instance In Engine.Engine.PlayingEvents.Where(Function(i) i.Evt Is ev).ToList
+            For Each act In ev.Actions
+                act.PlayEnd()
+            Next
+            ev.PlayEnd(instance)
+        Next
     End Sub
     ''' <summary>
     ''' Icons are laid out from the row's right edge leftwards, each taking 20 px plus the line
@@ -879,7 +896,16 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                         If SelectedObjects.Count > 1 Then
                             c.Text = "<Multiple elements selected>"
                         Else
-                            c.Text = ""
+                            ' The devices of the project's audio setup that fit the action's Device.
+                            Dim DeviceProperty = SelectedObjects(0).Obj.GetType.GetProperty("Device")
+                            CType(c, ComboBox).DisplayMember = "Name"
+                            CType(c, ComboBox).Items.Clear()
+                            If DeviceProperty IsNot Nothing Then
+                                For Each dc In MainProject.OpenedProject.AudioSetup.Devices
+                                    If DeviceProperty.PropertyType.IsInstanceOfType(dc.Device) Then CType(c, ComboBox).Items.Add(dc.Device)
+                                Next
+                                CType(c, ComboBox).SelectedItem = SelectedObjects(0).Obj.Device
+                            End If
                         End If
                     Case ColumnsTypes.PreRoll
                         If SelectedObjects.Count > 1 Then
@@ -942,10 +968,16 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
         Select Case sender.Tag
             Case ColumnsTypes.Number
                 ' Index 0 (▲) moves up and index 2 (▼) moves down, one step, through
-                ' ListIndexChange for a single selection. The first or last displayed row is not
-                ' moved past the end.
-                If sender.SelectedIndex = 0 And SelectedObjects.Count = 1 And (SelectedObjects(0) IsNot DisplayedObjects.First) Then
-                    Editor.Editor.ListIndexChange(Of Evt)(SelectedObjects(0).Obj.List, SelectedObjects(0).Obj.List.Events, SelectedObjects(0).Obj, SelectedObjects(0).Obj.List.Events.IndexOf(SelectedObjects(0).Obj) - 1)
+                ' ListIndexChange for a single selection: an event within its list, an action
+                ' within its event, never past either end.
+                If (sender.SelectedIndex = 0 Or sender.SelectedIndex = 2) And SelectedObjects.Count = 1 Then
+                    Dim o = SelectedObjects(0).Obj
+                    Dim target As Integer = If(TypeOf o Is Evt, o.List.Events, o.Parent.Actions).IndexOf(o) + sender.SelectedIndex - 1
+                    If TypeOf o Is Evt AndAlso target >= 0 AndAlso target < o.List.Events.Count Then
+                        Editor.Editor.ListIndexChange(Of Evt)(o.List, o.List.Events, o, target)
+                    ElseIf TypeOf o IsNot Evt AndAlso target >= 0 AndAlso target < o.Parent.Actions.Count Then
+                        Editor.Editor.ListIndexChange(Of Actions.Action)(o.Parent, o.Parent.Actions, o, target)
+                    End If
                 ElseIf sender.SelectedIndex = 0 And SelectedObjects.Count > 0 Then 'Multiple selection
                     Dim IndexMod As New List(Of Integer)
                     For Each Obj In SelectedObjects
@@ -958,8 +990,6 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                         IndexMod.Add(Obj.Obj.List.Events.IndexOf(Obj.Obj) - 1)
                     Next
                     Editor.Editor.ListMultipleIndexChange(Of Evt)(SelectedObjects(0).Obj.List, SelectedObjects(0).Obj.List.Events, GetSelectedObjects, IndexMod)
-                ElseIf sender.SelectedIndex = 2 And SelectedObjects.Count = 1 And (SelectedObjects(0) IsNot DisplayedObjects.Last) Then
-                    Editor.Editor.ListIndexChange(Of Evt)(SelectedObjects(0).Obj.List, SelectedObjects(0).Obj.List.Events, SelectedObjects(0).Obj, SelectedObjects(0).Obj.List.Events.IndexOf(SelectedObjects(0).Obj) + 1)
                 ElseIf sender.SelectedIndex = 2 And SelectedObjects.Count > 0 Then 'Multiple selection
                     Dim IndexMod As New List(Of Integer)
                     For Each Obj In SelectedObjects
@@ -979,6 +1009,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                     Editor.Editor.EditMultiple(GetSelectedObjects, "Name", sender.Text)
                 End If
             Case ColumnsTypes.Device
+                If SelectedObjects.Count = 1 AndAlso sender.SelectedItem IsNot Nothing Then Editor.Editor.Edit(SelectedObjects(0).Obj, "Device", sender.SelectedItem)
             Case ColumnsTypes.PreRoll
                 If SelectedObjects.Count = 1 Then
                     ' The masked text goes through Utils.CleanMaskedTextBox before
@@ -1000,8 +1031,24 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                     Editor.Editor.EditMultiple(GetSelectedObjects, "PostRoll", Utils.GetTimeAsInteger(Utils.CleanMaskedTextBox(sender)))
                 End If
             Case ColumnsTypes.ActionType
+                If SelectedObjects.Count = 1 Then InterfaceSystem.InterfaceSystem.OpenEditor(SelectedObjects(0).Obj)
             Case ColumnsTypes.Cues
+                If SelectedObjects.Count <> 1 Then Exit Sub
+                Dim o = SelectedObjects(0).Obj
+                Dim CuesEditor As New cueseditor With {.Dock = DockStyle.Fill, .Length = o.Length, .Cues = New List(Of Cue)(CType(o.Cues, List(Of Cue)))}
+                AddHandler CuesEditor.CueListEdited, Sub(cuelist) Editor.Editor.Edit(o, "Cues", New List(Of Cue)(cuelist))
+                Dim host As New Form With {.Text = o.Name & " - Cues", .Size = New Size(500, 350)}
+                host.Controls.Add(CuesEditor)
+                host.Show()
             Case ColumnsTypes.LoopAmount
+                ' Index 0 is -1 (loop forever), index 1 is 0, any other index n is n loops.
+                If sender.SelectedIndex < 0 Then Exit Sub
+                Dim loops As Integer = If(sender.SelectedIndex = 0, -1, If(sender.SelectedIndex = 1, 0, sender.SelectedIndex))
+                If SelectedObjects.Count = 1 Then
+                    Editor.Editor.Edit(SelectedObjects(0).Obj, "LoopEvent", loops)
+                ElseIf SelectedObjects.Count > 1 Then
+                    Editor.Editor.EditMultiple(GetSelectedObjects, "LoopEvent", loops)
+                End If
             Case ColumnsTypes.Comment
                 If SelectedObjects.Count = 1 Then
                     Editor.Editor.Edit(SelectedObjects(0).Obj, "Comment", sender.Text)

@@ -160,10 +160,9 @@ Partial Public Class Main
         If SelectedNow.Count = 0 Then Exit Sub
         'If all the selected objects are of the same type, show their properties in the right panel
         Dim t As Type = Utils.IsThisListMadeOnlyOfOneType(SelectedNow)
-        ' Mixed selections open no new panel.
-        If t IsNot Nothing Then
-            Debug.WriteLine(t.ToString)
-            Dim PanelToShow = InterfaceSystem.OpenEditorPanel(SelectedNow(0), "")
+        ' Mixed selections, objects without an editor and Live mode open no new panel.
+        Dim PanelToShow = If(t Is Nothing OrElse InterfaceSystem.Mode = InterfaceSystem.InterfaceMode.Live, Nothing, InterfaceSystem.OpenEditorPanel(SelectedNow(0), ""))
+        If PanelToShow IsNot Nothing Then
             Dim panel = Docker.ConvertToPanel(PanelToShow)
             Ribbon.AddPanel(panel, SelectedNow(0).Name)
             EditorTabs.Add(panel)

@@ -58,7 +58,7 @@ Module Editor
         Else
             ' An unchanged value records nothing and raises no event. The merge path above makes
             ' no such check.
-            If OnObject.GetType.GetProperty(PropertyName).GetValue(OnObject) = PropertyValue Then Exit Sub
+            If Object.Equals(OnObject.GetType.GetProperty(PropertyName).GetValue(OnObject), PropertyValue) Then Exit Sub
             Dim ModifInfo As New Edition(OnObject, PropertyName, PropertyValue)
             ' Apply runs before recording, so a change that throws leaves the history untouched.
             ModifInfo.Apply()

@@ -95,10 +95,17 @@ Module InterfaceSystem
 
         'Test to find the type of editor !
         Dim Ed As Object
-        ' The editor is late bound. Its type must expose EditedObject and Show.
-        Ed = Activator.CreateInstance(GetEditorTypeFor(ObjectToEdit))
+        ' The editor is late bound. Its type must expose EditedObject; a control is hosted in a form.
+        Dim EdType = GetEditorTypeFor(ObjectToEdit)
+        If EdType Is Nothing Then Exit Sub
+        Ed = Activator.CreateInstance(EdType)
         Ed.EditedObject = ObjectToEdit
-        Ed.Show()
+        Dim Host As Form = If(TypeOf Ed Is Form, Ed, New Form With {.Text = ObjectToEdit.Name, .Size = New Size(800, 300)})
+        If Host IsNot Ed Then
+            Ed.Dock = DockStyle.Fill
+            Host.Controls.Add(Ed)
+        End If
+        Host.Show()
         If StartUpArgs <> "" Then
             ' Any exception thrown inside RunStartUp is swallowed here as well, not only a missing
             ' member.
@@ -117,8 +124,10 @@ Module InterfaceSystem
         'Test to find the type of editor !
         Dim Ed As Object
         ' EditedObject is set before RunStartUp, so start-up code can use it. The caller must host
-        ' the returned control.
-        Ed = Activator.CreateInstance(GetEditorTypeFor(ObjectToEdit))
+        ' the returned control. An object without an editor gets none (Nothing).
+        Dim EdType = GetEditorTypeFor(ObjectToEdit)
+        If EdType Is Nothing Then Return Nothing
+        Ed = Activator.CreateInstance(EdType)
         Ed.EditedObject = ObjectToEdit
 
 
@@ -137,17 +146,14 @@ Module InterfaceSystem
     ''' Returns the type of WinForm that should be opened in order to edit the specifies object
     ''' </summary>
     Private Function GetEditorTypeFor(ByVal Obj As Object) As Type
-        ' Types must match exactly, so subclasses get no editor. Other types show a message and
-        ' return Nothing, and Activator.CreateInstance in the callers then throws
-        ' ArgumentNullException.
+        ' Types must match exactly, so subclasses get no editor. Other types return Nothing.
         Dim Ty As Type = Obj.GetType
         If Ty Is GetType(Engine.Evt) Then
             Return GetType(EventEditor)
         ElseIf Ty Is GetType(PlayAudio) Then
             Return GetType(PlayAudioUI)
-        Else
-            MsgBox("Editor not assigned. Check GetEditorTypeFor in Interface")
         End If
+        Return Nothing
     End Function
 
 

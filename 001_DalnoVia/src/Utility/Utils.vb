@@ -442,8 +442,8 @@ Module Utils
             For Each evt As Evt In evtlist.Events
                 For Each act In evt.Actions
                     Dim conv As Object = Convert.ChangeType(act, act.GetType)
-                    ' Late-bound: every action type in the project must expose a Device member.
-                    If CType(conv, Object).Device IsNot Nothing Then
+                    ' Late-bound: only action types that have a Device member are looked at.
+                    If act.GetType.GetProperty("Device") IsNot Nothing AndAlso CType(conv, Object).Device IsNot Nothing Then
                         If CType(conv, Object).Device Is device Then
                             result.Add(New Actions.LocatedAction(conv, evt, evtlist))
                         End If
