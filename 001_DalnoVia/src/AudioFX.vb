@@ -16,6 +16,14 @@ Public Class AudioFX
     Public Property OutputCS As ChannelSeparator Implements AudioDevice.OutputCS
     Public Property ConnectionsInstance As DeviceConnections Implements AudioDevice.ConnectionsInstance
 
+    ''' <summary>
+    ''' No effect is defined, so the inputs pass through, input i to output i.
+    ''' </summary>
     Public Sub ConnectInputs() Implements AudioDevice.ConnectInputs
+        Dim Sources As New List(Of NAudio.Wave.ISampleProvider)
+        For i = 0 To AmountOfInputs - 1
+            Sources.Add(Setup.Audio.AudioSetup.GetCSCForInChannel(Me, i))
+        Next
+        OutputCS = New ChannelSeparator(New MultiplexingSampleProvider(Sources, AmountOfOutputs))
     End Sub
 End Class

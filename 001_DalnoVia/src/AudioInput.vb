@@ -14,6 +14,13 @@ Public Class AudioInput
     Public Property OutputCS As ChannelSeparator Implements AudioDevice.OutputCS
     Public Property ConnectionsInstance As DeviceConnections Implements AudioDevice.ConnectionsInstance
 
+    ''' <summary>
+    ''' A sound-card input is not here, so its output reads silence.
+    ''' </summary>
+    Public Sub New()
+        OutputCS = New ChannelSeparator(New SilenceSampleProvider(NAudio.Wave.WaveFormat.CreateIeeeFloatWaveFormat(My.Settings.AudioSampleRate, AmountOfOutputs)))
+    End Sub
+
     Public Sub ConnectInputs() Implements AudioDevice.ConnectInputs
         'nothing to do
     End Sub

@@ -79,7 +79,7 @@ Public Class AudioMixer
             Return Nothing
         End Get
         Set(ByVal value As AudioMixerInput)
-            Mixer.Solo = value.NamixInput
+            Mixer.Solo = If(value Is Nothing, Nothing, value.NamixInput)
         End Set
     End Property
     Public Sub New()
@@ -150,6 +150,7 @@ Public Class AudioMixer
             AddHandler Meters.StreamVolume, AddressOf InterfaceSystem.InterfaceSystem.GatherVuMeterInformation
             Mixer.AddMixerInput(Meters)
             Dim Input As New AudioMixerInput With {.NamixInput = Mixer.MixerInputs.Last, .Mixer = Me, .Meters = Meters}
+            Input.ApplySettings()
             ' An Index of -1 appends at the end; any other value inserts at that position.
             If Index = -1 Then
                 Inputs.Add(Input)
@@ -169,6 +170,7 @@ Public Class AudioMixer
             AddHandler MixerInput.StreamVolume, AddressOf InterfaceSystem.InterfaceSystem.GatherVuMeterInformation
             Mixer.AddMixerInput(MixerInput)
             Dim Input As New AudioMixerInput With {.NamixInput = Mixer.MixerInputs.Last, .Mixer = Me, .Meters = MixerInput}
+            Input.ApplySettings()
             If Index = -1 Then
                 Inputs.Add(Input)
             Else
@@ -215,8 +217,8 @@ Public Class AudioMixer
                         End If
                         AllNewSources.Add(multiplexerInput)
                     Next
-                ElseIf TypeOf Source Is NAudio.Wave.SampleProviders.ChannelSeparatorConnector Then
-                    AllNewSources.Add(Input.Source)
+                ElseIf TypeOf Source Is NAudio.Wave.SampleProviders.ChannelSeparatorConnector OrElse TypeOf Source Is NAudio.Wave.SampleProviders.SilenceSampleProvider Then
+                    AllNewSources.Add(Source)
                 Else
                     ' Any other source shape cannot be split back into device channels.
                     Throw New Exception("Unknown Input Type")
@@ -229,6 +231,8 @@ Public Class AudioMixer
         Dim NewInput = AddMixerInput(AllNewSources.ToArray, IndexOfFirstInput)
         NewInput.InputStart = InputStart
         NewInput.InputEnd = InputEnd
+        ' The removed strips' connectors are disposed, so the new strip connects afresh.
+        ConnectInputs()
         Return NewInput
     End Function
     Public Function MergeInputs(InputStart As Integer, InputEnd As Integer) As AudioMixerInput
@@ -250,8 +254,15 @@ Public Class AudioMixer
         ' Each channel of the multiplexer becomes its own mono strip, inserted at consecutive
         ' positions starting at the original's index. The original is removed afterwards so the
         ' positions it shifts are already accounted for.
+        ' Each new strip reads its own device channel, from the original's InputStart on.
+        Dim Channel = Input.InputStart
         For Each multiplexerInput In CType(Source, NAudio.Wave.SampleProviders.MultiplexingSampleProvider).MultiplexerInputs
-            AddMixerInput({multiplexerInput}, CurrentIndex)
+            With AddMixerInput({multiplexerInput}, CurrentIndex)
+                .Name = "Input " & Channel + 1
+                .InputStart = Channel
+                .InputEnd = Channel
+            End With
+            Channel += 1
             CurrentIndex += 1
         Next
         Inputs.Remove(Input)
@@ -259,15 +270,17 @@ Public Class AudioMixer
     Public Event MixerInputRemoved(Input As AudioMixerInput)
     Public Sub RemoveMixerInput(Input As AudioMixerInput)
         If Input.NamixInput IsNot Nothing Then
-            If TypeOf Input.NamixInput.source Is NAudio.Wave.SampleProviders.MultiplexingSampleProvider Then
-                For Each multiplexerInput In CType(Input.NamixInput.source, NAudio.Wave.SampleProviders.MultiplexingSampleProvider).MultiplexerInputs
+            ' The mixer input's source is the strip's meter; the connectors are behind it.
+            Dim Connected = CType(Input.NamixInput.source, NAudio.Wave.SampleProviders.MeteringSampleProvider).Input
+            If TypeOf Connected Is NAudio.Wave.SampleProviders.MultiplexingSampleProvider Then
+                For Each multiplexerInput In CType(Connected, NAudio.Wave.SampleProviders.MultiplexingSampleProvider).MultiplexerInputs
                     If TypeOf multiplexerInput IsNot NAudio.Wave.SampleProviders.ChannelSeparatorConnector Then
                         Continue For
                     End If
                     CType(multiplexerInput, NAudio.Wave.SampleProviders.ChannelSeparatorConnector).Dispose()
                 Next
-            ElseIf TypeOf Input.NamixInput.source Is NAudio.Wave.SampleProviders.ChannelSeparatorConnector Then
-                CType(Input.NamixInput.source, NAudio.Wave.SampleProviders.ChannelSeparatorConnector).Dispose()
+            ElseIf TypeOf Connected Is NAudio.Wave.SampleProviders.ChannelSeparatorConnector Then
+                CType(Connected, NAudio.Wave.SampleProviders.ChannelSeparatorConnector).Dispose()
             End If
             Mixer.RemoveMixerInput(Input.NamixInput)
         End If
@@ -288,15 +301,16 @@ Public Class AudioMixer
     Public Sub Reconnect(Input As AudioMixerInput, ParamArray NewSources() As NAudio.Wave.ISampleProvider)
         If Input.NamixInput IsNot Nothing Then
             Mixer.RemoveMixerInput(Input.NamixInput.source)
-            If TypeOf Input.NamixInput.source Is NAudio.Wave.SampleProviders.MultiplexingSampleProvider Then
-                For Each multiplexerInput In CType(Input.NamixInput.source, NAudio.Wave.SampleProviders.MultiplexingSampleProvider).MultiplexerInputs
+            Dim Connected = CType(Input.NamixInput.source, NAudio.Wave.SampleProviders.MeteringSampleProvider).Input
+            If TypeOf Connected Is NAudio.Wave.SampleProviders.MultiplexingSampleProvider Then
+                For Each multiplexerInput In CType(Connected, NAudio.Wave.SampleProviders.MultiplexingSampleProvider).MultiplexerInputs
                     If TypeOf multiplexerInput IsNot NAudio.Wave.SampleProviders.ChannelSeparatorConnector Then
                         Continue For
                     End If
                     CType(multiplexerInput, NAudio.Wave.SampleProviders.ChannelSeparatorConnector).Dispose()
                 Next
-            ElseIf TypeOf Input.NamixInput.source Is NAudio.Wave.SampleProviders.ChannelSeparatorConnector Then
-                CType(Input.NamixInput.source, NAudio.Wave.SampleProviders.ChannelSeparatorConnector).Dispose()
+            ElseIf TypeOf Connected Is NAudio.Wave.SampleProviders.ChannelSeparatorConnector Then
+                CType(Connected, NAudio.Wave.SampleProviders.ChannelSeparatorConnector).Dispose()
             End If
         End If
         ' A single null source, like an empty array, leaves the input unconnected with no meter.
@@ -306,6 +320,7 @@ Public Class AudioMixer
             Mixer.AddMixerInput(Meters)
             Input.NamixInput = Mixer.MixerInputs.Last
             Input.Meters = Meters
+            Input.ApplySettings()
         ElseIf NewSources.Count > 1 Then
             For i = 0 To NewSources.Count - 1
                 ' Missing channels are filled with silence so the multiplexer keeps one output per
@@ -321,6 +336,7 @@ Public Class AudioMixer
             Mixer.AddMixerInput(MixerInput)
             Input.NamixInput = Mixer.MixerInputs.Last
             Input.Meters = MixerInput
+            Input.ApplySettings()
         Else
             Input.NamixInput = Nothing
             Input.Meters = Nothing
@@ -484,6 +500,23 @@ Public Class AudioMixer
             Next
             Return Numbers
         End Function
+
+        ''' <summary>
+        ''' Hands the strip's stored volume, mute, polarity and pan gains to a new mixer input.
+        ''' With one main channel or fewer there is no pan: the gain goes to the first output.
+        ''' </summary>
+        Friend Sub ApplySettings()
+            Volume = _Volume
+            Mute = _Mute
+            ReversePolarity = _ReversePolarity
+            If Mixer.AmountOfMainChannels > 1 Then
+                Mixer.CalcChannelsVolumes(Me)
+            Else
+                For Each gains In ChannelsVolumes
+                    gains(0) = 1
+                Next
+            End If
+        End Sub
 
         ReadOnly Property IsConnected As Boolean
             Get

@@ -97,14 +97,16 @@ Public Class AudioPlayer
             End If
         Next
     End Sub
-    Public Function Load(ByVal media As Media) As MediaPlayingInstance
+    Public Function Load(ByVal media As Media, Optional StartPos As Long = 0, Optional StopPos As Long = 0) As MediaPlayingInstance
         If Mode = AudioPlayerModes.SingleWithStopAtLoad Then StopAll()
         ' A file that cannot be opened throws here, before anything is added to the list.
         ' Instances with offline media are still kept, marked MediaError.
-        Dim tAFR As New AudioFileReader(media.FilePath)
+        Dim tAFR As New AudioFileReader(media.FilePath) With {.CurrentTime = TimeSpan.FromMilliseconds(StartPos)}
+        ' A stop position after the start plays the file up to it (in ms); otherwise to its end.
+        Dim tSource As IWaveProvider = If(StopPos > StartPos, New OffsetSampleProvider(tAFR) With {.Take = TimeSpan.FromMilliseconds(StopPos - StartPos)}.ToWaveProvider, tAFR)
         ' Resampled to the mixer's sample rate and channel count, because the mixer accepts only
         ' inputs that match its own format.
-        Dim tResampler As New MediaFoundationResampler(tAFR, WaveFormat)
+        Dim tResampler As New MediaFoundationResampler(tSource, WaveFormat)
         Dim mpi As New MediaPlayingInstance With {.AFR = tAFR, .Media = media, .Resampler = tResampler}
         If media.Status = Media.MediaStatus.Online Then
             mpi.Status = MediaPlayingInstance.MediaPlayingInstanceStatus.Ready
@@ -139,6 +141,11 @@ Public Class AudioPlayer
         Next
         Mixer.RemoveAllMixerInputs()
     End Sub
+    Public Sub [Stop](ByVal MediaPlayingInstance As MediaPlayingInstance)
+        Mixer.RemoveMixerInput(MediaPlayingInstance.Resampler)
+        MediaPlayingInstance.Status = MediaPlayingInstance.MediaPlayingInstanceStatus.Played
+        MediaPlayingInstances.Remove(MediaPlayingInstance)
+    End Sub
     Public Sub StopAll()
         Mixer.RemoveAllMixerInputs()
         ' Drops every instance without raising PlaybackStopped.
@@ -147,9 +154,8 @@ Public Class AudioPlayer
     Public Sub SetPos(ByVal position As Long)
         For Each mpi As MediaPlayingInstance In MediaPlayingInstances
             If mpi.Status = MediaPlayingInstance.MediaPlayingInstanceStatus.Playing Then
-                ' Only instances marked Playing move. The Long divided by 1000 becomes a Double
-                ' that is rounded back on assignment, so 1500 gives 1.5, stored as 2.
-                mpi.AFR.Position = position / 1000
+                ' Only instances marked Playing move, to position milliseconds.
+                mpi.AFR.CurrentTime = TimeSpan.FromMilliseconds(position)
             End If
         Next
     End Sub

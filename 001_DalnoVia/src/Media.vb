@@ -87,6 +87,13 @@ Public Class Media
         ' already been replaced.
         Size = Microsoft.VisualBasic.FileSystem.FileLen(path)
         LastModificationDate = IO.File.GetLastWriteTime(path)
+        ' The length in milliseconds, for the formats NAudio can read here.
+        Try
+            Using reader As New NAudio.Wave.AudioFileReader(path)
+                Length = reader.TotalTime.TotalMilliseconds
+            End Using
+        Catch ex As Exception
+        End Try
     End Sub
 
     Public Function CheckOnline() As Boolean

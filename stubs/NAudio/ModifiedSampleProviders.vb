@@ -121,9 +121,12 @@ Namespace Global.NAudio.Wave.SampleProviders
             End SyncLock
         End Sub
 
-        ''' <summary>Reads frames from the source and queues each channel to every connector. A read that loops back here gets nothing.</summary>
-        Friend Function Pump(frames As Integer) As Boolean
-            If Reading Then Return False
+        ''' <summary>
+        ''' Reads frames from the source and queues each channel to every connector. A read that
+        ''' loops back here, or one by a detached connector, gets nothing.
+        ''' </summary>
+        Friend Function Pump(requester As ChannelSeparatorConnector, frames As Integer) As Boolean
+            If Reading OrElse Not Connectors.Contains(requester) Then Return False
             Reading = True
             Try
                 Dim channels = Source.WaveFormat.Channels
@@ -172,7 +175,7 @@ Namespace Global.NAudio.Wave.SampleProviders
             If Separator Is Nothing Then Return count
             SyncLock Separator
                 Do While Queue.Count < count
-                    If Not Separator.Pump(count - Queue.Count) Then Exit Do
+                    If Not Separator.Pump(Me, count - Queue.Count) Then Exit Do
                 Loop
                 Dim n = Math.Min(count, Queue.Count)
                 For i = 0 To n - 1

@@ -223,6 +223,7 @@ Module Editor
     ''' </summary>
     Public Event ModificationDone(Modification As Modification)
     Private Sub ModifDone(modif As Modification)
+        MainProject.OpenedProject.Edited = True
         RaiseEvent ModificationDone(modif)
     End Sub
 

@@ -331,7 +331,7 @@ Module Engine
         If l Is Nothing Then Exit Sub
         Dim a = l.NextLoop
         If a = True Then
-            Play(EPI.Evt, True)
+            Play(EPI.Evt, True, l)
         Else
             l.Terminate()
         End If
@@ -344,13 +344,13 @@ Module Engine
     End Sub
 
     Public Sub Play(Evt As Evt, Optional IgnoreLoops As Boolean = False, Optional EventLooper As EventLooper = Nothing)
-        ' Preload only starts a task, so Play does not wait for preloading to finish.
-        If Not PreloadedEvents.Contains(Evt) Then Preload(Evt)
-        ' Only finite loop options get a looper. NeverLoop and InfiniteLoop need no counting.
-        If Not IgnoreLoops And Evt.LoopEvent <> Evt.LoopMode.DontLoop And Evt.LoopEvent <> Evt.LoopMode.LoopInfinite Then
+        ' Every loop option but DontLoop gets a looper; a replay hands on its looper.
+        If Not IgnoreLoops And Evt.LoopEvent <> Evt.LoopMode.DontLoop Then
             EventLooper = New EventLooper(Evt, Evt.LoopEvent, WhatTimeIsIt) : EventLoopers.Add(EventLooper)
         End If
         Task.Run(Sub()
+                     ' An event that is not preloaded yet is preloaded first, on the same task.
+                     If Not PreloadedEvents.Contains(Evt) Then Evt.Preload()
                      Dim playinginstance = Evt.Play
                      ' Instance is set only after Evt.Play returns on the pool thread. Until then
                      ' GetLoopStatusForEvent cannot find this looper.
@@ -359,7 +359,9 @@ Module Engine
     End Sub
 
     Public Sub PauseAll()
-
+        For Each dc In MainProject.OpenedProject.AudioSetup.Devices
+            If TypeOf dc.Device Is AudioPlayer Then CType(dc.Device, AudioPlayer).Pause()
+        Next
     End Sub
 
     Public Sub RearmEvent()

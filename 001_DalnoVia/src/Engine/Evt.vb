@@ -204,7 +204,7 @@ Public Class Evt
         For Each a In Me.Actions
             For Each c In a.Cues
                 Dim cu = Utils.Clone(c)
-                cu.Position += a.AfterHowLongDoIStart(True, False) 'Add preroll
+                cu.Position += a.AfterHowLongDoIStart(True, True)
                 cu.Name = a.Name & " - " & cu.Name 'Add Action name
 
                 eventcueslist.Add(cu)

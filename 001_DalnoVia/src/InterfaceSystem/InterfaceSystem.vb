@@ -206,10 +206,9 @@ Module InterfaceSystem
                 If PlayingEvents.Count > 1 Then
                     'Multiple events are playing !
                     If Status <> "" Then Status = Status & " | "
-                    ' Only the first two checks short-circuit. For any other mode, both operands
-                    ' of the final And are evaluated, so lp must not be Nothing, even for
-                    ' LoopInfinite.
-                    If OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.EndCurrentEventIfLooped Or OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.DontLoop OrElse (Not (OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.LoopInfinite) And lp.CurrentLoopNumber = lp.NumberOfLoops) Then
+                    ' A finite loop whose looper is not found yet shows its end, as a last pass
+                    ' does.
+                    If OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.EndCurrentEventIfLooped Or OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.DontLoop OrElse (Not (OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.LoopInfinite) AndAlso (lp Is Nothing OrElse lp.CurrentLoopNumber = lp.NumberOfLoops)) Then
                         Status = Status & "End " & OnePlayingEvent.Evt.Name & " " & Utils.GetTimeAsString(CLng(Math.Abs(OnePlayingEvent.Evt.PlaybackInfo.PlayEndAt - time)), False) & "s"
                     ElseIf OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.LoopInfinite Then
                         Status = Status & "Next " & OnePlayingEvent.Evt.Name & " " & Utils.GetTimeAsString(CLng(Math.Abs(OnePlayingEvent.Evt.PlaybackInfo.PlayEndAt - time)), False) & "s"
@@ -219,7 +218,7 @@ Module InterfaceSystem
                         Status = Status & OnePlayingEvent.Evt.Name & " " & lp.CurrentLoopNumber + 1 & "/" & lp.NumberOfLoops & " " & Utils.GetTimeAsString(CLng(Math.Abs(OnePlayingEvent.Evt.PlaybackInfo.PlayEndAt - time)), False) & "s"
                     End If
                 Else
-                    If OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.EndCurrentEventIfLooped Or OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.DontLoop OrElse (Not (OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.LoopInfinite) And lp.CurrentLoopNumber = lp.NumberOfLoops) Then
+                    If OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.EndCurrentEventIfLooped Or OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.DontLoop OrElse (Not (OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.LoopInfinite) AndAlso (lp Is Nothing OrElse lp.CurrentLoopNumber = lp.NumberOfLoops)) Then
                         Status = Status & "End of Event " & OnePlayingEvent.Evt.Name & " in " & Utils.GetTimeAsString(CLng(Math.Abs(OnePlayingEvent.Evt.PlaybackInfo.PlayEndAt - time)), False) & "s"
                     ElseIf OnePlayingEvent.Evt.LoopEvent = Evt.LoopMode.LoopInfinite Then
                         Status = Status & "Next " & OnePlayingEvent.Evt.Name & " in " & Utils.GetTimeAsString(CLng(Math.Abs(OnePlayingEvent.Evt.PlaybackInfo.PlayEndAt - time)), False) & "s"
@@ -243,7 +242,11 @@ Module InterfaceSystem
         Dim PlayingActionsCount As Integer = 0
 
         For Each t In PlayingEvents
-            For Each Ac In t.Evt.Actions
+            For Each Ac In t.ActionsInstances
+                Select Case Ac.Status(time)
+                    Case EventPlayingInstance.StatusOfPlaying.NotYetStarted : WaitingActionsCount += 1
+                    Case EventPlayingInstance.StatusOfPlaying.InPreRoll, EventPlayingInstance.StatusOfPlaying.Playing, EventPlayingInstance.StatusOfPlaying.InPostRoll : PlayingActionsCount += 1
+                End Select
             Next
         Next
 
@@ -385,7 +388,7 @@ Module InterfaceSystem
     Public Sub GatherVuMeterInformation(sender As NAudio.Wave.SampleProviders.MeteringSampleProvider, e As NAudio.Wave.SampleProviders.StreamVolumeEventArgs)
         If MainForm Is Nothing Then Exit Sub
         Try
-            MainForm.Invoke(New GatherVuMeterInformation_ToMainThread(AddressOf GatherVuMeterInformation_OnMainThread), sender, e)
+            MainForm.BeginInvoke(New GatherVuMeterInformation_ToMainThread(AddressOf GatherVuMeterInformation_OnMainThread), sender, e)
         Catch
             ' Sometime, Mainform.Invoke can throw an exception if the user just closed the interface 
             Exit Sub

@@ -144,8 +144,10 @@ Module ProjectFileManagement
             ElseIf prop.PropertyType.ToString.ToLower.StartsWith("system.drawing.color") Then 'Condition nécessaire pour les propriétés Color car elle seule a comme type de base la valeur ARGB...
                 ' A Color is stored as its ARGB integer, for example "#Clr-16777216".
                 file.SaveProperty("O-" & ThisObjPosition & "-" & prop.Name, "#Clr" & CType(prop.GetValue(Obj), Drawing.Color).ToArgb)
-            Else
-                file.SaveProperty("O-" & ThisObjPosition & "-" & prop.Name, prop.GetValue(Obj))
+            ElseIf TypeOf prop.GetValue(Obj) Is IConvertible Then
+                ' Runtime objects such as an audio device's OutputCS cannot become text and are
+                ' rebuilt on opening. Dates keep their sub-second part.
+                file.SaveProperty("O-" & ThisObjPosition & "-" & prop.Name, If(TypeOf prop.GetValue(Obj) Is Date, CDate(prop.GetValue(Obj)).ToString("o"), prop.GetValue(Obj)))
             End If
         Next
     End Sub
@@ -162,6 +164,7 @@ Module ProjectFileManagement
     Public Sub OpenProject(filename As String)
         If CheckSaved() Then Exit Sub
         MainProject.OpenedProject = LoadObject(filename)
+        MainProject.OpenedProject.AudioSetup.Build()
         ' ProjectChanged fires before FilePath is corrected, so handlers still see the stored
         ' path.
         RaiseEvent ProjectChanged()
@@ -229,7 +232,7 @@ Module ProjectFileManagement
                         If arrayofobj(ObjectPosition).GetType().GetProperty(name).PropertyType.ToString.Contains("+") Then 'Si c'est un enum
                             arrayofobj(ObjectPosition).GetType().GetProperty(name).SetValue(arrayofobj(ObjectPosition), CType(adfsl.Value, Integer))
                         Else
-                            arrayofobj(ObjectPosition).GetType().GetProperty(name).SetValue(arrayofobj(ObjectPosition), Convert.ChangeType(adfsl.Value, arrayofobj(ObjectPosition).GetType().GetProperty(name).PropertyType))
+                            arrayofobj(ObjectPosition).GetType().GetProperty(name).SetValue(arrayofobj(ObjectPosition), Convert.ChangeType(adfsl.Value.Replace("&newln&", vbCrLf), arrayofobj(ObjectPosition).GetType().GetProperty(name).PropertyType))
                         End If
                     End If
                 End If

@@ -257,6 +257,9 @@ Module Utils
         Dim result As New EvtList
         Dim Links As New List(Of EventLink)
         CopyAll(EventList, result, Links)
+        For Each ev In result.Events
+            ev.List = result
+        Next
 
         For Each Link As EventLink In Links
             If Link.LinkType = EventLink.LinkTypes.Parent Then

@@ -30,7 +30,7 @@ Public Class PlayAudio
     ''' Must run before Play, which hands Device the instance loaded here.
     ''' </summary>
     Public Overrides Sub Preload()
-        Me.MediaPlayingInstance = Me.Device.Load(Me.Media)
+        Me.MediaPlayingInstance = Me.Device.Load(Me.Media, FileStartPos, FileStopPos)
     End Sub
 
     Public Property FileStartPos As Long
@@ -40,8 +40,12 @@ Public Class PlayAudio
         Me.Device.Play(Me.MediaPlayingInstance)
     End Sub
 
+    ''' <summary>
+    ''' As DelayAction: time left before the action starts, negative once it plays.
+    ''' </summary>
     Public Overrides Function GetPos(Instance As EventPlayingInstance, Optional timebase As ULong = 0) As Long
-        Return 0
+        If timebase = 0 Then timebase = Engine.WhatTimeIsIt
+        Return Me.AfterHowLongDoIStart(True, True) - CLng(timebase - Instance.PlaybackInfo.PlayAt)
     End Function
 
     Public Overrides Function EditorType() As Type
@@ -49,10 +53,14 @@ Public Class PlayAudio
     End Function
 
     Public Overrides Sub PlayEnd()
+        If Me.MediaPlayingInstance IsNot Nothing Then Me.Device.Stop(Me.MediaPlayingInstance)
     End Sub
 
+    ''' <summary>
+    ''' Moves the playing file to NewPos milliseconds after its start position.
+    ''' </summary>
     Public Overrides Sub SetPos(Instance As EventPlayingInstance, NewPos As ULong)
-
+        If Me.MediaPlayingInstance IsNot Nothing Then Me.MediaPlayingInstance.AFR.CurrentTime = TimeSpan.FromMilliseconds(FileStartPos + NewPos)
     End Sub
 
     ''' <summary>

@@ -8,15 +8,12 @@ Public Class AudioSetup
     Public Property Devices As List(Of DeviceConnections) = New List(Of DeviceConnections)
 
     ''' <summary>
-    ''' Replaces the whole layout, then reconnects only the destination devices of the given
-    ''' modifications. A device named in several modifications is reconnected once per modification.
+    ''' Replaces the whole layout, then rebuilds it: a device whose output count changed has a new
+    ''' OutputCS, so everything downstream must connect again, not only the changed connections.
     ''' </summary>
     Public Sub Refresh(NewConnectionLayout As List(Of AudioSetup.DeviceConnections), ModificationsToApply As List(Of Connection))
         Devices = NewConnectionLayout
-
-        For Each Modification In ModificationsToApply
-            Modification.DestinationInput.Device.Device.ConnectInputs()
-        Next
+        Build()
     End Sub
 
     ''' <summary>
@@ -108,12 +105,9 @@ Public Class AudioSetup
     ''' ChannelNumber must be a valid index into Inputs.
     ''' </summary>
     Public Shared Function GetCSCForInChannel(DeviceConnections As AudioSetup.DeviceConnections, ChannelNumber As Integer) As NAudio.Wave.ISampleProvider
-        Dim Receiver = DeviceConnections.Device
-
-
-        ' An unconnected input is fed mono silence at the configured sample rate, so readers
-        ' always get a provider.
-        If DeviceConnections.Inputs(ChannelNumber).Connections.Count = 0 Then
+        ' An unconnected input, or one of a device not in the opened project yet, is fed mono
+        ' silence at the configured sample rate, so readers always get a provider.
+        If DeviceConnections Is Nothing OrElse DeviceConnections.Inputs(ChannelNumber).Connections.Count = 0 Then
             'Silence
             Return New NAudio.Wave.SampleProviders.SilenceSampleProvider(NAudio.Wave.WaveFormat.CreateIeeeFloatWaveFormat(My.Settings.AudioSampleRate, 1)) 'Whenever in doubt, mono
         Else
