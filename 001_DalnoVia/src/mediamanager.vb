@@ -35,7 +35,7 @@ Public Class mediamanager
             it.SubItems.Add(med.Name)
             it.SubItems.Add(med.Type.ToString)
             it.SubItems.Add(med.FilePath)
-            it.SubItems.Add(IIf(med.Online, "Online", "Offline"))
+            it.SubItems.Add(IIf(med.CheckOnline, "Online", "Offline"))
             Dim actions = Utils.WhereIsItUsed(med)
             it.SubItems.Add("Used in " & actions.Count & " actions")
             If med.Type = Media.Types.Unknown Then
@@ -149,12 +149,25 @@ Public Class mediamanager
         End If
     End Sub
 
+    ''' <summary>
+    ''' A plain file of the media's paths, one a line.
+    ''' </summary>
     Private Sub ExportMediaListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportMediaListToolStripMenuItem.Click
-
+        Dim sfd As New SaveFileDialog With {.Title = "Export Media List", .Filter = "Media lists|*.txt|All Files|*.*"}
+        If sfd.ShowDialog() <> DialogResult.OK Then Exit Sub
+        File.WriteAllLines(sfd.FileName, MainProject.OpenedProject.MediaList.Select(Function(m) m.FilePath))
     End Sub
 
+    ''' <summary>
+    ''' Adds each file of a media list that exists.
+    ''' </summary>
     Private Sub ImportMediaListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportMediaListToolStripMenuItem.Click
-
+        Dim ofd As New OpenFileDialog With {.Title = "Import Media List", .Filter = "Media lists|*.txt|All Files|*.*"}
+        If ofd.ShowDialog() <> DialogResult.OK Then Exit Sub
+        For Each line In File.ReadAllLines(ofd.FileName)
+            If File.Exists(line) Then MainProject.OpenedProject.MediaList.Add(New Media(line))
+        Next
+        RefreshList()
     End Sub
 
     Private Sub ExportAllMediaToToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportAllMediaToToolStripMenuItem.Click
@@ -211,7 +224,7 @@ Public Class mediamanager
 
     Private Sub ListView2_MouseDoubleClick(sender As Object, e As EventArgs) Handles ListView2.MouseDoubleClick
         If ListView2.SelectedItems.Count = 1 Then
-            Utils.OpenEditor(ListView2, Nothing, Nothing, Nothing, "")
+            InterfaceSystem.InterfaceSystem.OpenEditor(ListView2.SelectedItems(0).Tag)
         End If
     End Sub
 
@@ -232,7 +245,7 @@ Public Class mediamanager
 
     Private Sub OpenWithToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenWithToolStripMenuItem.Click
         Dim a As New Process
-        a.StartInfo.FileName = "C:\Windows\System32\openwith.exe"
+        a.StartInfo.FileName = "openwith.exe"
         a.StartInfo.Arguments = """" + ListView1.SelectedItems(0).Tag.FilePath + """"
         a.Start()
     End Sub
@@ -240,7 +253,7 @@ Public Class mediamanager
     Private Sub RevealOnExplorerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RevealOnExplorerToolStripMenuItem.Click
         For Each a As ListViewItem In ListView1.SelectedItems
             Dim b As New Process
-            b.StartInfo.FileName = "C:\Windows\explorer.exe"
+            b.StartInfo.FileName = "explorer.exe"
             b.StartInfo.Arguments = "/select,""" + a.Tag.FilePath + """"
             b.Start()
         Next
@@ -408,7 +421,7 @@ Public Class mediamanager
 
     Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
         If ListView1.SelectedItems.Count = 0 Then Exit Sub
-        ListView1.SelectedItems(0).Tag.Notes = TextBox2.Text
+        ListView1.SelectedItems(0).Tag.Comment = TextBox2.Text
     End Sub
 
     Private Sub ClearAllUnusedMediaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ClearAllUnusedMediaToolStripMenuItem.Click

@@ -1,20 +1,18 @@
 Imports DalnoVia.InterfaceSystem
 
 ''' <summary>
-''' Lets the user pick one media item of the open project by name. The dropdown index must always
-''' equal the item's index in MediaList.
+''' Lets the user pick one media item of the open project by name. The dropdown holds the Media
+''' themselves, shown by Name, so a change in MediaList cannot shift them.
 ''' </summary>
 Public Class mediaselector
     Event MediaChanged(media As Media)
     Public Property SelectedMedia As Media
         Get
             ' With no items or no selection, this returns Nothing instead of indexing MediaList.
-            If (ComboBox1.Items.Count = 0 Or ComboBox1.SelectedIndex = -1) Or ComboBox1.SelectedItem = Nothing Then
+            If (ComboBox1.Items.Count = 0 Or ComboBox1.SelectedIndex = -1) Or ComboBox1.SelectedItem Is Nothing Then
                 Return Nothing
             Else
-                ' The dropdown holds only names, so the Media object is found by position in
-                ' MediaList.
-                Return MainProject.OpenedProject.MediaList(ComboBox1.SelectedIndex)
+                Return ComboBox1.SelectedItem
             End If
            
         End Get
@@ -29,7 +27,7 @@ Public Class mediaselector
                 End If
             End If
             'get the index of the media object you want selected in the dropdown box...
-            Dim Index As Integer = MainProject.OpenedProject.MediaList.IndexOf(value)
+            Dim Index As Integer = ComboBox1.Items.IndexOf(value)
             If Index <> -1 Then
                 ComboBox1.SelectedIndex = Index
             Else
@@ -87,6 +85,7 @@ Public Class mediaselector
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        ComboBox1.DisplayMember = "Name"
         RefreshMedia()
     End Sub
 
@@ -98,7 +97,7 @@ Public Class mediaselector
         End If
         ComboBox1.Items.Clear()
         For Each media In MainProject.OpenedProject.MediaList
-            ComboBox1.Items.Add(media.Name)
+            ComboBox1.Items.Add(media)
             If SelectedMedia Is media Then
                 ComboBox1.SelectedIndex = ComboBox1.Items.Count - 1
             End If
@@ -118,14 +117,19 @@ Public Class mediaselector
         If ComboBox1.SelectedIndex = -1 Then
             RaiseEvent MediaChanged(Nothing)
         Else
-            RaiseEvent MediaChanged(MainProject.OpenedProject.MediaList(ComboBox1.SelectedIndex))
+            RaiseEvent MediaChanged(ComboBox1.SelectedItem)
         End If
     End Sub
 
+    ''' <summary>
+    ''' The list is read again each time it opens, so changes made in the media manager show.
+    ''' </summary>
+    Private Sub ComboBox1_DropDown(sender As Object, e As EventArgs) Handles ComboBox1.DropDown
+        RefreshMedia(SelectedMedia)
+    End Sub
+
     Private Sub importmedia1_NewMediaImported(media As Media) Handles Importmedia1.NewMediaImported
-        ' This keeps names aligned with MediaList only if the imported media was added at the end
-        ' of that list.
-        ComboBox1.Items.Add(media.Name)
+        ComboBox1.Items.Add(media)
         ComboBox1.SelectedIndex = ComboBox1.Items.Count - 1
         RaiseEvent MediaChanged(media)
     End Sub

@@ -236,7 +236,7 @@ Module Utils
 
 
     Public Function GetFileName(FilePath As String, Optional WithExtension As Boolean = False) As String
-        Dim Temp As String = Mid(FilePath, InStrRev(FilePath, "\") + 1)
+        Dim Temp As String = Mid(FilePath, Math.Max(InStrRev(FilePath, "\"), InStrRev(FilePath, "/")) + 1)
         If WithExtension Then Return Temp
         ' Only the last extension is removed: "a.b.wav" gives "a.b".
         Return Mid(Temp, 1, InStrRev(Temp, ".") - 1)
@@ -246,7 +246,7 @@ Module Utils
         Return Mid(FilePath, InStrRev(FilePath, ".") + 1).ToUpper
     End Function
     Public Function GetFolder(FilePath As String) As String
-        Return Mid(FilePath, 1, InStrRev(FilePath, "\") - 1)
+        Return Mid(FilePath, 1, Math.Max(InStrRev(FilePath, "\"), InStrRev(FilePath, "/")) - 1)
     End Function
 
     ''' <summary>
