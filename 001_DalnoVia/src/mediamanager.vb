@@ -46,8 +46,7 @@ Public Class mediamanager
                 AddSubLineToDropDown(UnusedMediaToolStripMenuItem.DropDownItems, med.Name, it)
             End If
 
-            ' Row colour and the offline dropdown come from CheckOnline, not from the Online flag
-            ' shown in the Status column.
+            ' Row colour, the offline dropdown and the Status column all come from CheckOnline.
             Dim online = med.CheckOnline
             If online Then
                 it.BackColor = Color.FromArgb(48, 88, 48)

@@ -57,7 +57,8 @@ Namespace Global.NAudio.Wave
             Do While State <> PlaybackState.Stopped
                 If State = PlaybackState.Playing Then
                     SyncLock Me
-                        Dim block(Source.WaveFormat.AverageBytesPerSecond * Latency \ 1000 \ Source.WaveFormat.BlockAlign * Source.WaveFormat.BlockAlign - 1) As Byte
+                        Dim frames = Source.WaveFormat.SampleRate * Latency \ 1000
+                        Dim block(frames * Source.WaveFormat.BlockAlign - 1) As Byte
                         Dim got = Source.Read(block, 0, block.Length)
                         Writer.Write(block, 0, got)
                         Writer.Flush()

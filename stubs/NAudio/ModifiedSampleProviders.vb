@@ -8,7 +8,7 @@ Namespace Global.NAudio.Wave.SampleProviders
 
     Friend Module NAudioOwn
         ''' <summary>Makes an instance of NAudio's own class of that name in NAudio.Wave.SampleProviders.</summary>
-        Function Create(name As String, ParamArray args() As Object) As Object
+        Function Create(name As String, ParamArray args() As Object) As ISampleProvider
             Return Activator.CreateInstance(GetType(ISampleProvider).Assembly.GetType("NAudio.Wave.SampleProviders." & name, True), args)
         End Function
     End Module
@@ -216,7 +216,7 @@ Namespace Global.NAudio.Wave.SampleProviders
     Public Class MeteringSampleProvider
         Implements ISampleProvider
 
-        Private ReadOnly Own As Object
+        Private ReadOnly Own As ISampleProvider
         Public ReadOnly Property Input As ISampleProvider
         Public Event StreamVolume(sender As MeteringSampleProvider, e As StreamVolumeEventArgs)
 
@@ -245,7 +245,7 @@ Namespace Global.NAudio.Wave.SampleProviders
     Public Class MultiplexingSampleProvider
         Implements ISampleProvider
 
-        Private ReadOnly Own As Object
+        Private ReadOnly Own As ISampleProvider
         Public ReadOnly Property MultiplexerInputs As List(Of ISampleProvider)
 
         Public Sub New(inputs As IEnumerable(Of ISampleProvider), outputs As Integer)
@@ -254,7 +254,7 @@ Namespace Global.NAudio.Wave.SampleProviders
         End Sub
 
         Public Sub ConnectInputToOutput(inputChannel As Integer, outputChannel As Integer)
-            Own.ConnectInputToOutput(inputChannel, outputChannel)
+            Own.GetType.GetMethod("ConnectInputToOutput").Invoke(Own, {inputChannel, outputChannel})
         End Sub
 
         Public ReadOnly Property WaveFormat As WaveFormat Implements ISampleProvider.WaveFormat

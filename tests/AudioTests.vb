@@ -1,0 +1,123 @@
+Imports DalnoVia.Engine
+Imports DalnoVia.Engine.Actions
+Imports NAudio.Wave
+
+Public Class AudioTests
+    Private Function MixerWithStrips(Optional inputs As Integer = 2) As AudioMixer
+        Dim mixer As New AudioMixer With {.AmountOfInputs = inputs}
+        Setup(mixer)
+        mixer.ConnectInputs()
+        Return mixer
+    End Function
+
+    <Fact>
+    Public Sub APlayAudioEventComesOutOfTheOutputPannedAsTheStripsSay()
+        Dim folder = NewFolder()
+        Dim player As New AudioPlayer With {.Name = "Player"}
+        Dim mixer As New AudioMixer With {.Name = "Mixer", .AmountOfInputs = 2}
+        Dim output As New AudioOutput With {.Name = "Output"}
+        Dim layout = Setup(player, mixer, output)
+        Connect(layout(0), 0, layout(1), 0)
+        Connect(layout(0), 1, layout(1), 1)
+        Connect(layout(1), 0, layout(2), 0)
+        Connect(layout(1), 1, layout(2), 1)
+        MainProject.OpenedProject.AudioSetup.Refresh(layout, New List(Of Setup.Audio.AudioSetup.Connection))
+        mixer.Inputs(0).Volume = 1 : mixer.Inputs(0).Pan = 1
+        mixer.Inputs(1).Volume = 1 : mixer.Inputs(1).Pan = 0
+        MainProject.OpenedProject.AudioSetup.Refresh(layout, New List(Of Setup.Audio.AudioSetup.Connection))
+        output.DeviceIndex = 0
+        output.ConnectInputs()
+
+        Dim ev As New Evt("Song", MainProject.OpenedProject.StartEventList)
+        Dim play As New PlayAudio With {.Parent = ev, .Device = player, .Media = New Media(ConstantWav(folder, 0.5, 0.25))}
+        ev.Actions.Add(play)
+        Assert.Equal(1000UL, play.Length)
+        DalnoVia.Engine.Engine.Initialize()
+        DalnoVia.Engine.Engine.Play(ev)
+        Threading.Thread.Sleep(800)
+        output.DeviceIndex = -1
+
+        Dim copy = Path.Combine(folder, "out.wav")
+        File.Copy(Path.Combine(Path.GetTempPath(), "DirectSoundOut-standin.wav"), copy, True)
+        Using reader As New AudioFileReader(copy)
+            Dim buffer(CInt(reader.Length / 4) - 1) As Single
+            reader.Read(buffer, 0, buffer.Length)
+            Dim frames = Enumerable.Range(0, buffer.Length \ 2).Where(Function(f) buffer(2 * f) <> 0 Or buffer(2 * f + 1) <> 0).ToList
+            Assert.NotEmpty(frames)
+            ' The left strip goes right and the right strip left, so the levels swap on the way.
+            Assert.Equal(0.25, buffer(2 * frames(frames.Count \ 2)), 3)
+            Assert.Equal(0.5, buffer(2 * frames(frames.Count \ 2) + 1), 3)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PanFollowsTheBandsOfTheMainChannels()
+        Dim mixer = MixerWithStrips()
+        mixer.Inputs(0).Pan = 0.25F
+        Assert.Equal({1.0F, 0.5F}, mixer.Inputs(0).ChannelsVolumes(0))
+        mixer.Inputs(0).Pan = 0
+        Assert.Equal({1.0F, 0F}, mixer.Inputs(0).ChannelsVolumes(0))
+        mixer.OutputsContour = 0
+        mixer.Inputs(0).Pan = 0.5F
+        Assert.Equal({0.5F, 0.5F}, mixer.Inputs(0).ChannelsVolumes(0))
+    End Sub
+
+    <Fact>
+    Public Sub AStripKeepsItsSettingsWhenItIsConnectedAgain()
+        Dim mixer = MixerWithStrips()
+        With mixer.Inputs(0)
+            .Volume = 0.7F : .Mute = True : .ReversePolarity = True : .Pan = 0.25F
+        End With
+        mixer.ConnectInputs()
+        With mixer.Inputs(0).NamixInput
+            Assert.Equal(0.7F, .Volume)
+            Assert.True(.Mute)
+            Assert.True(.PolarityReverse)
+            Assert.Equal({1.0F, 0.5F}, .ChannelVolumes(0))
+        End With
+
+        mixer.AmountOfMainChannels = 1
+        mixer.ConnectInputs()
+        Assert.Equal(1.0F, mixer.Inputs(0).ChannelsVolumes(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub SoloPicksOneStripAndNothingReleasesIt()
+        Dim mixer = MixerWithStrips()
+        mixer.Solo = mixer.Inputs(1)
+        Assert.Same(mixer.Inputs(1), mixer.Solo)
+        mixer.Solo = Nothing
+        Assert.Null(mixer.Solo)
+    End Sub
+
+    <Fact>
+    Public Sub MergedInputsExpandBackToTheirOwnChannels()
+        Dim mixer = MixerWithStrips(3)
+        Dim merged = mixer.MergeInputs(0, 1)
+        Assert.Equal(2, mixer.Inputs.Count)
+        Assert.Equal(2, merged.Channels)
+        Assert.Equal({0, 1}, {merged.InputStart, merged.InputEnd})
+
+        mixer.ExpandInput(mixer.Inputs(0))
+        mixer.ConnectInputs()
+        Assert.Equal({0, 1, 2}, mixer.Inputs.Select(Function(i) i.InputStart))
+        Assert.Equal({"Input 1", "Input 2", "Input 3"}, mixer.Inputs.Select(Function(i) i.Name))
+    End Sub
+
+    <Fact>
+    Public Sub ApplyAfterAnOutputCountChangeConnectsTheNewOutputs()
+        Dim folder = NewFolder()
+        Dim player As New AudioPlayer
+        Dim mixer As New AudioMixer With {.AmountOfInputs = 1}
+        Dim layout = Setup(player, mixer)
+        Connect(layout(0), 0, layout(1), 0)
+        MainProject.OpenedProject.AudioSetup.Build()
+        player.AmountOfOutputs = 1
+        player.Reset()
+        MainProject.OpenedProject.AudioSetup.Refresh(layout, New List(Of Setup.Audio.AudioSetup.Connection))
+        mixer.Inputs(0).Volume = 1
+
+        player.Play(player.Load(New Media(ConstantWav(folder, 0.5, 0.5))))
+        Assert.Equal(0.5F, Levels(mixer.Mixer, 1000)(0), 3)
+    End Sub
+End Class
