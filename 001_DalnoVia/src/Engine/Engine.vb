@@ -153,13 +153,16 @@ Module Engine
         'Run flag raisings
         If PlannedFlagRaises.Count > 0 Then
             If mastercounter >= PlannedFlagRaises(0).RunAfter Then
-                Select Case PlannedFlagRaises(0).Flag
-                    ' Only the EventFinished flag does anything. Its ReturnObject must be an
+                ' The flag leaves the queue before it acts, since ending an event can replay it
+                ' (a loop), which queues a new flag from another thread.
+                Dim flag = PlannedFlagRaises(0)
+                PlannedFlagRaises.RemoveAt(0)
+                Select Case flag.Flag
+                    ' Only the EndOfEvent flag does anything. Its ReturnObject must be an
                     ' EventPlayingInstance, or DirectCast throws.
-                    Case Flags.EndOfEvent : Dim c = DirectCast(PlannedFlagRaises(0).ReturnObject, EventPlayingInstance) : c.Evt.PlayEnd(c)
+                    Case Flags.EndOfEvent : Dim c = DirectCast(flag.ReturnObject, EventPlayingInstance) : c.Evt.PlayEnd(c)
                     Case Else : Exit Select
                 End Select
-                PlannedFlagRaises.RemoveAt(0)
             End If
         End If
 

@@ -1,0 +1,74 @@
+Imports DalnoVia.Engine
+Imports DalnoVia.Engine.Actions
+Imports DalnoVia.Utility
+
+Public Class EngineTests
+    Private Shared Function NewEvent(loops As Integer, ParamArray lengths() As ULong) As Evt
+        MainProject.OpenedProject = New Project
+        Dim ev As New Evt("Looped", MainProject.OpenedProject.StartEventList) With {.LoopEvent = loops}
+        For Each l In lengths
+            ev.Actions.Add(New DelayAction With {.Parent = ev, .Length = l})
+        Next
+        MainProject.OpenedProject.StartEventList.Events.Add(ev)
+        DalnoVia.Engine.Engine.Initialize()
+        Return ev
+    End Function
+
+    Private Shared Function CountPlays(ev As Evt, wait As Integer) As Integer
+        Dim plays = 0
+        Dim counter As EventPlayingEventHandler = Sub(i, t)
+                                                      If i.Evt Is ev Then Threading.Interlocked.Increment(plays)
+                                                  End Sub
+        AddHandler DalnoVia.Engine.Engine.EventPlaying, counter
+        DalnoVia.Engine.Engine.Play(ev)
+        Threading.Thread.Sleep(wait)
+        RemoveHandler DalnoVia.Engine.Engine.EventPlaying, counter
+        Return plays
+    End Function
+
+    <Fact>
+    Public Sub AnEventLoopsItsNumberOfTimesThenItsLooperEnds()
+        Dim ev = NewEvent(3, 60)
+        Assert.Equal(3, CountPlays(ev, 600))
+        Assert.DoesNotContain(DalnoVia.Engine.Engine.EventLoopers, Function(l) l.EvtToLoop Is ev)
+    End Sub
+
+    <Fact>
+    Public Sub AnInfiniteLoopKeepsPlayingAndTheStatusTextsFollowIt()
+        Dim ev = NewEvent(Evt.LoopMode.LoopInfinite, 80)
+        Dim n = CountPlays(ev, 400)
+        Assert.True(n >= 3)
+        Assert.StartsWith("Next Looped in", InterfaceSystem.InterfaceSystem.GenerateGlobalStatus(DalnoVia.Engine.Engine.WhatTimeIsIt))
+        For Each looper In DalnoVia.Engine.Engine.EventLoopers.ToList
+            looper.Terminate()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TheEventStatusCountsPlayingAndWaitingActions()
+        Dim ev = NewEvent(0, 5000, 5000)
+        CountPlays(ev, 100)
+        Assert.Equal("1 actions playing, 1 ready", InterfaceSystem.InterfaceSystem.GenerateEventStatus(DalnoVia.Engine.Engine.WhatTimeIsIt))
+        For Each instance In DalnoVia.Engine.Engine.PlayingEvents.ToList
+            instance.Evt.PlayEnd(instance)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ActionCuesShareTheEventTimelineWithThePreRoll()
+        Dim ev = NewEvent(0, 100, 100)
+        ev.PreRoll = 1000
+        ev.Cues.Add(New Cue With {.Name = "event", .Position = 50})
+        ev.Actions(1).Cues.Add(New Cue With {.Name = "action", .Position = 10})
+        ev.MergeAllCuesInAllCues()
+        Assert.Equal({1050UL, 1110UL}, ev.AllCues.Select(Function(c) c.Position))
+    End Sub
+
+    <Fact>
+    Public Sub ADuplicatedListOwnsItsEvents()
+        Dim ev = NewEvent(0, 100)
+        Dim copy = Utils.Clone(MainProject.OpenedProject.StartEventList)
+        Assert.Same(copy, copy.Events(0).List)
+        Assert.Equal(0, copy.Events(0).Index)
+    End Sub
+End Class
