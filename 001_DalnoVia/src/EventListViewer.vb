@@ -593,31 +593,19 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
         Return {}
     End Function
     Private Sub IconClick(Highlighted As Object, IconNumber As Integer)
-        If InterfaceSystem.InterfaceSystem.Mode = InterfaceSystem.InterfaceSystem.InterfaceMode.Edit Then
-            Select Case Highlighted.GetType
-                Case GetType(Evt)
-                    If IconNumber = 0 Then
-                        Engine.Engine.Preload(Highlighted)
-                    ElseIf IconNumber = 1 Then
-                        Engine.Engine.Play(Highlighted, False, Nothing)
-                    ElseIf IconNumber = 2 Then
-                        StopEvent(Highlighted)
-                    ElseIf IconNumber = 3 Then
-                        InterfaceSystem.InterfaceSystem.OpenEditor(Highlighted, "")
-                    End If
-            End Select
-        ElseIf InterfaceSystem.InterfaceSystem.Mode = InterfaceSystem.InterfaceSystem.InterfaceMode.Live Then
-            Select Case Highlighted.GetType
-                Case GetType(Evt)
-                    If IconNumber = 0 Then
-                        Engine.Engine.Preload(Highlighted)
-                    ElseIf IconNumber = 1 Then
-                        Engine.Engine.Play(Highlighted, False, Nothing)
-                    ElseIf IconNumber = 2 Then
-                        StopEvent(Highlighted)
-                    End If
-            End Select
-        End If
+        ' Preload, play and stop work in both modes; the editor icon exists in Edit mode only.
+        Select Case Highlighted.GetType
+            Case GetType(Evt)
+                If IconNumber = 0 Then
+                    Engine.Engine.Preload(Highlighted)
+                ElseIf IconNumber = 1 Then
+                    Engine.Engine.Play(Highlighted, False, Nothing)
+                ElseIf IconNumber = 2 Then
+                    StopEvent(Highlighted)
+                ElseIf IconNumber = 3 AndAlso InterfaceSystem.InterfaceSystem.Mode = InterfaceSystem.InterfaceSystem.InterfaceMode.Edit Then
+                    InterfaceSystem.InterfaceSystem.OpenEditor(Highlighted, "")
+                End If
+        End Select
     End Sub
 
     ''' <summary>Ends the event's playing instances: their actions' PlayEnd, then Evt.PlayEnd.</summary>
