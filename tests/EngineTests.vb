@@ -65,6 +65,19 @@ Public Class EngineTests
     End Sub
 
     <Fact>
+    Public Sub EventsPlayedTogetherAllEndAndTheClockRuns()
+        Dim events = Enumerable.Range(0, 300).Select(Function(i) NewEvent(0, 2)).ToList
+        Dim ended = 0
+        Dim counter As EventFinishedEventHandler = Sub(i, t) Threading.Interlocked.Increment(ended)
+        AddHandler DalnoVia.Engine.Engine.EventFinished, counter
+        Parallel.ForEach(events, Sub(ev) DalnoVia.Engine.Engine.Play(ev))
+        Assert.True(WaitFor(Function() ended >= events.Count))
+        RemoveHandler DalnoVia.Engine.Engine.EventFinished, counter
+        Dim time = DalnoVia.Engine.Engine.WhatTimeIsIt
+        Assert.True(WaitFor(Function() DalnoVia.Engine.Engine.WhatTimeIsIt > time))
+    End Sub
+
+    <Fact>
     Public Sub ADuplicatedListOwnsItsEvents()
         Dim ev = NewEvent(0, 100)
         Dim copy = Utils.Clone(MainProject.OpenedProject.StartEventList)

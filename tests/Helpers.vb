@@ -34,6 +34,38 @@ Module Helpers
         destination.Inputs(input).Connections.Add(c)
     End Sub
 
+    ''' <summary>
+    ''' Answers the next modal dialogs, one text each, as a user would: the text goes into the
+    ''' dialog's text box or file name box, then its default button is pressed (Yes for a message).
+    ''' </summary>
+    Sub Answer(ParamArray texts() As String)
+        Dim pending As New Queue(Of String)(texts)
+        Dim answered As Form = Nothing
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                                   If dialog Is Nothing OrElse dialog Is answered OrElse pending.Count = 0 Then Exit Sub
+                                   answered = dialog
+                                   Dim box As Control = dialog.Controls.OfType(Of TextBox).FirstOrDefault
+                                   If box Is Nothing Then box = dialog.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                   If box IsNot Nothing Then box.Text = pending.Peek
+                                   pending.Dequeue()
+                                   If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.DialogResult = DialogResult.Yes
+                                   If pending.Count = 0 Then timer.Stop()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Lets the window's messages flow, as the program's own loop does, until the condition holds or two seconds pass.</summary>
+    Function WaitFor(condition As Func(Of Boolean)) As Boolean
+        Dim clock = Stopwatch.StartNew
+        Do Until condition() OrElse clock.ElapsedMilliseconds > 2000
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+        Return condition()
+    End Function
+
     ''' <summary>Reads count frames from a provider and returns the mean of each channel.</summary>
     Function Levels(provider As ISampleProvider, frames As Integer) As Single()
         Dim channels = provider.WaveFormat.Channels

@@ -609,7 +609,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
     End Sub
 
     ''' <summary>Ends the event's playing instances: their actions' PlayEnd, then Evt.PlayEnd.</summary>
-    Private Sub StopEvent(ev As Evt)
+    Friend Sub StopEvent(ev As Evt)
         For Each instance In Engine.Engine.PlayingEvents.Where(Function(i) i.Evt Is ev).ToList
             For Each act In ev.Actions
                 act.PlayEnd()

@@ -3,8 +3,10 @@ Imports DalnoVia.InterfaceSystem
 Public Class LiveRibbon
 
     Implements IInterfaceSystemComponent
+    ''' <summary>The event the play button plays (Event > Define as next event); without one, the first event of the first list.</summary>
+    Public NextEvent As Engine.Evt
     Private Sub NextEventButton_Click(sender As Object, e As EventArgs) Handles NextEventButton.Click
-        Engine.Engine.Play(MainProject.OpenedProject.EventLists(0).Events(0), False, Nothing)
+        Engine.Engine.Play(If(NextEvent, MainProject.OpenedProject.EventLists(0).Events(0)), False, Nothing)
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click

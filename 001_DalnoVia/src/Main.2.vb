@@ -117,7 +117,13 @@ Partial Public Class Main
         My.Settings.RecentProjects = ed.InitialList
     End Sub
     Private Sub ImportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportToolStripMenuItem.Click
-
+        Dim ofd As New OpenFileDialog With {.Title = "Import / Merge", .Filter = My.Settings.SoftwareName + " Projects|*.alb|All Files|*.*"}
+        If ofd.ShowDialog <> DialogResult.OK Then Exit Sub
+        ' The event lists and media of that project join the opened one.
+        Dim other As Project = ProjectManagement.LoadObject(ofd.FileName)
+        MainProject.OpenedProject.EventLists.AddRange(other.EventLists)
+        MainProject.OpenedProject.MediaList.AddRange(other.MediaList)
+        MainProject.OpenedProject.Edited = True
     End Sub
     Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem.Click
         ProjectManagement.SaveProject()
@@ -207,15 +213,17 @@ Partial Public Class Main
     End Sub
 
     Private Sub CutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CutToolStripMenuItem.Click
-
+        Clipboard = EventListViewer1.GetSelectedObjects()
+        DeleteObjects(Clipboard)
     End Sub
 
     Private Sub CopyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem.Click
-
+        Clipboard = EventListViewer1.GetSelectedObjects()
     End Sub
 
     Private Sub PasteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem.Click
-
+        If Clipboard Is Nothing Then Exit Sub
+        InsertAfterSelection(CType(Clipboard, List(Of Object)).Select(AddressOf CopyOf).ToList)
     End Sub
 
     Private Sub EditSelectedElementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditSelectedElementToolStripMenuItem.Click
@@ -226,17 +234,78 @@ Partial Public Class Main
     End Sub
 
     Private Sub DuplicateElementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DuplicateElementToolStripMenuItem.Click
-
+        InsertAfterSelection(EventListViewer1.GetSelectedObjects().Select(AddressOf CopyOf).ToList)
     End Sub
 
     Private Sub DuplicateElementAsReferenceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DuplicateElementAsReferenceToolStripMenuItem.Click
-
+        InsertAfterSelection(EventListViewer1.GetSelectedObjects())
     End Sub
     Private Sub DeleteElementToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteElementToolStripMenuItem.Click
-
+        DeleteObjects(EventListViewer1.GetSelectedObjects())
     End Sub
     Private Sub FindReplaceToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles FindReplaceToolStripMenuItem.Click
+        Dim find = InputBox("Find in the names of this list's events and actions:", "Finder")
+        If find = "" Then Exit Sub
+        Dim replacement = InputBox("Replace " & find & " with:", "Finder", find)
+        If replacement = "" Then Exit Sub
+        ' One undoable edit per renamed event or action.
+        Dim objects As New List(Of Object)
+        For Each ev In EventListViewer1.StartEventList.Events
+            objects.Add(ev)
+            objects.AddRange(ev.Actions)
+        Next
+        For Each o In objects
+            If o.Name.Contains(find) Then Editor.Edit(o, "Name", o.Name.Replace(find, replacement))
+        Next
+    End Sub
 
+    ''' <summary>The selected events, and the events of the selected actions, each once.</summary>
+    Private Function SelectedEvents() As List(Of Object)
+        Return EventListViewer1.GetSelectedObjects().Select(Function(o) If(TypeOf o Is Engine.Evt, o, o.Parent)).Distinct.ToList
+    End Function
+
+    ''' <summary>A copy of an event (in the viewed list) or of an action.</summary>
+    Private Function CopyOf(o As Object) As Object
+        If TypeOf o IsNot Engine.Evt Then Return Clone(CType(o, Engine.Actions.Action))
+        Dim ev = Clone(CType(o, Engine.Evt))
+        ev.List = EventListViewer1.StartEventList
+        Return ev
+    End Function
+
+    ''' <summary>
+    ''' Inserts after the selection, one undoable step for each kind: events into the viewed list,
+    ''' after the last selected event or at its end; actions into the first selected event, after
+    ''' its last selected action or at its end.
+    ''' </summary>
+    Private Sub InsertAfterSelection(objects As List(Of Object))
+        Dim selection = EventListViewer1.GetSelectedObjects()
+        Dim list = EventListViewer1.StartEventList
+        Dim events = objects.Where(Function(o) TypeOf o Is Engine.Evt).ToList
+        If events.Count > 0 Then
+            Dim indexes = selection.Select(Function(o) list.Events.IndexOf(If(TypeOf o Is Engine.Evt, o, o.Parent))).Where(Function(i) i >= 0).ToList
+            Dim at = If(indexes.Count = 0, list.Events.Count, indexes.Max + 1)
+            Editor.ListMultipleAdd(list, list.Events, events, Enumerable.Range(at, events.Count).ToList)
+        End If
+        Dim actions = objects.Where(Function(o) TypeOf o IsNot Engine.Evt).ToList
+        Dim ev As Engine.Evt = SelectedEvents.FirstOrDefault
+        If actions.Count = 0 OrElse ev Is Nothing Then Exit Sub
+        For Each act In actions
+            act.Parent = ev
+        Next
+        Dim actionIndexes = selection.Select(Function(o) ev.Actions.IndexOf(TryCast(o, Engine.Actions.Action))).Where(Function(i) i >= 0).ToList
+        Dim actionAt = If(actionIndexes.Count = 0, ev.Actions.Count, actionIndexes.Max + 1)
+        Editor.ListMultipleAdd(ev, ev.Actions, actions, Enumerable.Range(actionAt, actions.Count).ToList)
+    End Sub
+
+    ''' <summary>Removes events from the viewed list and actions from their events, undoably, in list order.</summary>
+    Private Sub DeleteObjects(objects As List(Of Object))
+        Dim list = EventListViewer1.StartEventList
+        Dim events = objects.Where(Function(o) TypeOf o Is Engine.Evt).OrderBy(Function(o) list.Events.IndexOf(o)).ToList
+        If events.Count > 0 Then Editor.ListMultipleRemove(list, list.Events, events)
+        For Each group In objects.Where(Function(o) TypeOf o IsNot Engine.Evt AndAlso Not events.Contains(o.Parent)).GroupBy(Function(o) o.Parent)
+            Dim ev As Engine.Evt = group.Key
+            Editor.ListMultipleRemove(ev, ev.Actions, group.OrderBy(Function(o) ev.Actions.IndexOf(o)).ToList)
+        Next
     End Sub
 
     Private Sub SelectAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectAllToolStripMenuItem.Click
@@ -285,6 +354,7 @@ Partial Public Class Main
         If MainProject.OpenedProject.EventLists.Count = 0 Then
             MainProject.OpenedProject.EventLists.Add(New EvtList("Main"))
         End If
+        If Not MainProject.OpenedProject.EventLists.Contains(MainProject.OpenedProject.StartEventList) Then MainProject.OpenedProject.StartEventList = MainProject.OpenedProject.EventLists(0)
         SelectEventList(0)
     End Sub
     Private Sub DuplicateToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DuplicateToolStripMenuItem1.Click
@@ -294,12 +364,25 @@ Partial Public Class Main
         SelectEventList(ls)
     End Sub
     Private Sub ExportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportToolStripMenuItem.Click
+        Dim sfd As New SaveFileDialog With {.Title = "Export Event List", .Filter = My.Settings.SoftwareName + " Event Lists|*.alb", .FileName = EventListViewer1.StartEventList.Name}
+        If sfd.ShowDialog = DialogResult.OK Then ProjectManagement.SaveObject(EventListViewer1.StartEventList, sfd.FileName)
     End Sub
     Private Sub ImportToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ImportToolStripMenuItem1.Click
+        Dim ofd As New OpenFileDialog With {.Title = "Import Event List", .Filter = My.Settings.SoftwareName + " Event Lists|*.alb|All Files|*.*"}
+        If ofd.ShowDialog = DialogResult.OK Then ImportEventList(ofd.FileName)
+    End Sub
+    ''' <summary>Adds the event list of a file to the project and shows it.</summary>
+    Private Sub ImportEventList(file As String)
+        Dim list As EvtList = ProjectManagement.LoadObject(file)
+        MainProject.OpenedProject.EventLists.Add(list)
+        SelectEventList(list)
     End Sub
     Private Sub SaveAsTemplateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsTemplateToolStripMenuItem.Click
+        Dim a = InputBox("Under which name do you want to save this item?", "Save as Template")
+        If a <> "" Then ProjectManagement.SaveObject(EventListViewer1.StartEventList, My.Settings.AppFolder + "Templates\EventLists\" + a + ".alb")
     End Sub
     Private Sub OpenTemplateToolStripMenuItem_DropDownOpened(sender As Object, e As EventArgs) Handles OpenTemplateToolStripMenuItem.DropDownOpened
+        LoadTemplatesTo(My.Settings.AppFolder + "Templates\EventLists", OpenTemplateToolStripMenuItem.DropDownItems, Sub(item, args) ImportEventList(item.Tag), 0)
     End Sub
     Private Sub EditEventsListsOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditEventsListsOrderToolStripMenuItem.Click
         Dim oe = New ordereditor(MainProject.OpenedProject.EventLists)
@@ -325,45 +408,95 @@ Partial Public Class Main
         LoadListTo(MainProject.OpenedProject.EventLists, MoveToAnotherEventsListToolStripMenuItem.DropDownItems, New EventHandler(AddressOf MoveToAnotherEventsListToolStripMenuItem_Click), 0)
     End Sub
     Private Sub NewEventToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewEventToolStripMenuItem.Click
+        AddNewEvent(EventListViewer1.StartEventList.Events.Count)
     End Sub
 
     Private Sub NewEventBeforeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewEventBeforeToolStripMenuItem.Click
+        AddNewEvent(SelectedEvents.Min(Function(ev) EventListViewer1.StartEventList.Events.IndexOf(ev)))
     End Sub
 
     Private Sub NewEventAfterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewEventAfterToolStripMenuItem.Click
+        AddNewEvent(SelectedEvents.Max(Function(ev) EventListViewer1.StartEventList.Events.IndexOf(ev)) + 1)
+    End Sub
+    Private Sub AddNewEvent(index As Integer)
+        Dim list = EventListViewer1.StartEventList
+        Editor.ListAdd(list, list.Events, New Engine.Evt(Engine.Evt.DefaultName, list), Math.Max(index, 0))
     End Sub
 
     Private Sub EditEventToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditEventToolStripMenuItem.Click
+        For Each ev In SelectedEvents()
+            InterfaceSystem.OpenEditor(ev, "")
+        Next
     End Sub
 
     Private Sub DuplicateEventToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DuplicateEventToolStripMenuItem.Click
+        InsertAfterSelection(SelectedEvents.Select(AddressOf CopyOf).ToList)
     End Sub
 
     Private Sub DuplicateEventAsReferenceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DuplicateEventAsReferenceToolStripMenuItem.Click
+        InsertAfterSelection(SelectedEvents)
     End Sub
 
     Private Sub DeleteEventToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteEventToolStripMenuItem.Click
+        DeleteObjects(SelectedEvents)
     End Sub
 
     Private Sub MoveUpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MoveUpToolStripMenuItem.Click
+        MoveSelectedEvents(-1)
     End Sub
 
     Private Sub MoveDownToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MoveDownToolStripMenuItem.Click
+        MoveSelectedEvents(1)
+    End Sub
+    ''' <summary>Moves the selected events one place in one undoable step; nothing moves past either end.</summary>
+    Private Sub MoveSelectedEvents(direction As Integer)
+        Dim list = EventListViewer1.StartEventList
+        Dim events = SelectedEvents()
+        Dim targets = events.Select(Function(ev) list.Events.IndexOf(ev) + direction).ToList
+        If events.Count = 0 OrElse targets.Min < 0 OrElse targets.Max >= list.Events.Count Then Exit Sub
+        Editor.ListMultipleIndexChange(list, list.Events, events, targets)
     End Sub
 
     Private Sub CopyToAnotherEventsListToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        SendSelectionTo(sender, True)
     End Sub
     Private Sub CopyAsReferenceToAnotherEventsListToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        SendSelectionTo(sender, False)
     End Sub
 
     Private Sub MoveToAnotherEventsListToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        DeleteObjects(SendSelectionTo(sender, True))
     End Sub
+    ''' <summary>
+    ''' Adds the selected events (copies, or the same events as starters) to the end of the list in
+    ''' the item's Tag, in one undoable step. From the Action menu, copies of the selected actions go
+    ''' there in a new event. Returns what was sent.
+    ''' </summary>
+    Private Function SendSelectionTo(item As ToolStripItem, copies As Boolean) As List(Of Object)
+        Dim target As EvtList = item.Tag
+        Dim sent = EventListViewer1.GetSelectedObjects()
+        Dim added As New List(Of Object)
+        If item.OwnerItem Is CopyToAnotherEventsListToolStripMenuItem1 OrElse item.OwnerItem Is MoveToAnotherEventsListToolStripMenuItem1 Then
+            Dim holder As New Engine.Evt(Engine.Evt.DefaultName, target)
+            For Each act In sent
+                holder.Actions.Add(Clone(CType(act, Engine.Actions.Action)))
+                holder.Actions.Last.Parent = holder
+            Next
+            added.Add(holder)
+        Else
+            sent = SelectedEvents()
+            added = sent.Select(Function(o) If(copies, Clone(CType(o, Engine.Evt)), o)).ToList
+            If copies Then added.ForEach(Sub(ev) ev.List = target)
+        End If
+        If added.Count > 0 Then Editor.ListMultipleAdd(target, target.Events, added)
+        Return sent
+    End Function
 
     Private Sub FindReplaceToolStripMenuItem_Click(sender As Object, e As EventArgs)
     End Sub
 
     Private Sub DefineAsNextLineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DefineAsNextLineToolStripMenuItem.Click
-
+        LiveRibbon1.NextEvent = SelectedEvents.FirstOrDefault
     End Sub
     Private Sub EditEventsOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditEventsOrderToolStripMenuItem.Click
         Dim ed As New ordereditor(EventListViewer1.StartEventList.Events)
@@ -407,7 +540,18 @@ Partial Public Class Main
         InterfaceSystem.OpenTool(GetType(dualmode))
     End Sub
     Private Sub ResetTheLiveStatusToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetTheLiveStatusToolStripMenuItem.Click
-
+        Engine.Engine.EventLoopers.Clear()
+        For Each instance In Engine.Engine.PlayingEvents.ToList
+            EventListViewer1.StopEvent(instance.Evt)
+        Next
+        Engine.Engine.PreloadedEvents.Clear()
+        For Each list In MainProject.OpenedProject.EventLists
+            For Each ev In list.Events
+                ev.Status = Engine.Evt.EventStatus.IDLE
+                ev.Actions.ForEach(Sub(act) act.Status = Engine.Evt.EventStatus.IDLE)
+            Next
+        Next
+        EventListViewer1.DrawList()
     End Sub
 
 #End Region
@@ -415,10 +559,13 @@ Partial Public Class Main
 #Region "Show"
 
     Private Sub ShowEventActionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowEventActionsToolStripMenuItem.Click
+        My.Settings.ShowEventActions = ShowEventActionsToolStripMenuItem.Checked
+        EventListViewer1.DrawList()
     End Sub
 
     Private Sub FixRibbonHeightToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FixRibbonHeightToolStripMenuItem.Click
         SplitContainer1.IsSplitterFixed = FixRibbonHeightToolStripMenuItem.Checked
+        My.Settings.FixRibbonHeight = FixRibbonHeightToolStripMenuItem.Checked
     End Sub
 
 #End Region

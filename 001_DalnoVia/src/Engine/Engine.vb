@@ -7,6 +7,7 @@ Module Engine
     Private NextActions As New List(Of DelayedAction)
     Private PlannedFlagRaises As New List(Of DelayedFlagRaise)
     Private NextCustomEvents As New List(Of DelayedCustomEvent)
+    Private ReadOnly QueuesLock As New Object
 
 #Region "Events"
     '======================================================================================================================================================
@@ -109,6 +110,8 @@ Module Engine
     Public Sub EngineTick() 'If timer is manual, run this at 1ms interval
         mastercounter += 1
 
+        ' Plays schedule into these queues and lists from other threads, so they change under one lock.
+        SyncLock QueuesLock
         'Run actions
         If NextActions.Count > 0 Then
             ' The RunXxxIn methods keep each queue sorted by RunAfter, so only the head is
@@ -165,6 +168,7 @@ Module Engine
                 End Select
             End If
         End If
+        End SyncLock
 
         If mastercounter Mod My.Settings.InterfaceRefreshInterval = 0 Then
             ' This runs on a pool thread. The list is cleared only after the RefreshInterface
@@ -183,6 +187,7 @@ Module Engine
         ' Example: timebase 1000 and delay 250 give RunAfter 1250.
         Dim a As New DelayedAction(action, delaytime + timebase)
 
+        SyncLock QueuesLock
         If NextActions.Count = 0 Then
             NextActions.Add(a)
         Else
@@ -197,6 +202,7 @@ Module Engine
             Next
             NextActions.Add(a)
         End If
+        End SyncLock
     End Sub
 
     Public Sub RaiseCustomEventIn(eventnumber As Integer, returnvalue As Object, delaytime As ULong, Optional timebase As ULong = 0)
@@ -206,6 +212,7 @@ Module Engine
 
         Dim a As New DelayedCustomEvent(eventnumber, returnvalue, delaytime + timebase)
 
+        SyncLock QueuesLock
         If NextCustomEvents.Count = 0 Then
             NextCustomEvents.Add(a)
         Else
@@ -217,12 +224,14 @@ Module Engine
             Next
             NextCustomEvents.Add(a)
         End If
+        End SyncLock
     End Sub
 
     Public Sub RaiseFlagIn(flag As Flags, returnvalue As Object, delaytime As ULong, Optional timebase As ULong = 0)
         If timebase = 0 Then timebase = mastercounter
         Dim a As New DelayedFlagRaise(flag, returnvalue, delaytime + timebase)
 
+        SyncLock QueuesLock
         If PlannedFlagRaises.Count = 0 Then
             PlannedFlagRaises.Add(a)
         Else
@@ -234,6 +243,7 @@ Module Engine
             Next
             PlannedFlagRaises.Add(a)
         End If
+        End SyncLock
 
 
     End Sub
@@ -297,19 +307,25 @@ Module Engine
 
 #Region "Evt and Action functions : Back from instances and events"
     Public Sub EventPreloaded_Back(Evt As Evt, timebase As ULong)
-        PreloadedEvents.Add(Evt)
+        SyncLock QueuesLock
+            PreloadedEvents.Add(Evt)
+        End SyncLock
         RaiseEvent EventPreloaded(Evt, timebase)
     End Sub
 
     Public Sub EventPlaying_Back(EventInstance As EventPlayingInstance, timebase As ULong)
-        PreloadedEvents.Remove(EventInstance.Evt)
-        PlayingEvents.Add(EventInstance)
+        SyncLock QueuesLock
+            PreloadedEvents.Remove(EventInstance.Evt)
+            PlayingEvents.Add(EventInstance)
+        End SyncLock
         RaiseEvent EventPlaying(EventInstance, timebase)
     End Sub
 
     Public Sub EventFinished_Back(EventInstance As EventPlayingInstance, timebase As ULong)
-        PlayingEvents.Remove(EventInstance)
-        JustFinishedEvents.Add(EventInstance)
+        SyncLock QueuesLock
+            PlayingEvents.Remove(EventInstance)
+            JustFinishedEvents.Add(EventInstance)
+        End SyncLock
         RaiseEvent EventFinished(EventInstance, timebase)
     End Sub
 
