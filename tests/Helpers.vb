@@ -34,26 +34,37 @@ Module Helpers
         destination.Inputs(input).Connections.Add(c)
     End Sub
 
-    ''' <summary>
-    ''' Answers the next modal dialogs, one text each, as a user would: the text goes into the
-    ''' dialog's text box or file name box, then its default button is pressed (Yes for a message).
-    ''' </summary>
-    Sub Answer(ParamArray texts() As String)
-        Dim pending As New Queue(Of String)(texts)
-        Dim answered As Form = Nothing
+    ''' <summary>Handles the next modal dialogs the program opens, one step each, as a user would.</summary>
+    Sub OnDialogs(ParamArray steps() As Action(Of Form))
+        Dim pending As New Queue(Of Action(Of Form))(steps)
+        Dim handled As Form = Nothing
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    Dim dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
-                                   If dialog Is Nothing OrElse dialog Is answered OrElse pending.Count = 0 Then Exit Sub
-                                   answered = dialog
-                                   Dim box As Control = dialog.Controls.OfType(Of TextBox).FirstOrDefault
-                                   If box Is Nothing Then box = dialog.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                   If box IsNot Nothing Then box.Text = pending.Peek
-                                   pending.Dequeue()
-                                   If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.DialogResult = DialogResult.Yes
+                                   If dialog Is Nothing OrElse dialog Is handled OrElse pending.Count = 0 Then Exit Sub
+                                   handled = dialog
+                                   pending.Dequeue()(dialog)
                                    If pending.Count = 0 Then timer.Stop()
                                End Sub
         timer.Start()
+    End Sub
+
+    ''' <summary>Types each text into the next dialog's text or file name box, then presses its default button (Yes for a message).</summary>
+    Sub Answer(ParamArray texts() As String)
+        OnDialogs(texts.Select(Function(text) CType(Sub(dialog As Form)
+                                                        Dim box = AllControls(dialog).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
+                                                        If box IsNot Nothing Then box.Text = text
+                                                        If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.DialogResult = DialogResult.Yes
+                                                    End Sub, Action(Of Form))).ToArray)
+    End Sub
+
+    Function AllControls(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>Presses the button that shows the text.</summary>
+    Sub Press(parent As Control, text As String)
+        AllControls(parent).OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
     End Sub
 
     ''' <summary>Lets the window's messages flow, as the program's own loop does, until the condition holds or two seconds pass.</summary>

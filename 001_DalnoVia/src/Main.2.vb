@@ -244,7 +244,7 @@ Partial Public Class Main
         DeleteObjects(EventListViewer1.GetSelectedObjects())
     End Sub
     Private Sub FindReplaceToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles FindReplaceToolStripMenuItem.Click
-        Dim find = InputBox("Find in the names of this list's events and actions:", "Finder")
+        Dim find = InputBox("Text to find in the names:", "Finder")
         If find = "" Then Exit Sub
         Dim replacement = InputBox("Replace " & find & " with:", "Finder", find)
         If replacement = "" Then Exit Sub
