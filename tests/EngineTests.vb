@@ -4,6 +4,11 @@ Imports DalnoVia.Utility
 
 Public Class EngineTests
     Private Shared Function NewEvent(loops As Integer, ParamArray lengths() As ULong) As Evt
+        ' Whatever another test left playing ends first.
+        DalnoVia.Engine.Engine.EventLoopers.Clear()
+        For Each instance In DalnoVia.Engine.Engine.PlayingEvents.ToList
+            instance.Evt.PlayEnd(instance)
+        Next
         MainProject.OpenedProject = New Project
         Dim ev As New Evt("Looped", MainProject.OpenedProject.StartEventList) With {.LoopEvent = loops}
         For Each l In lengths
@@ -38,7 +43,14 @@ Public Class EngineTests
         Dim ev = NewEvent(Evt.LoopMode.LoopInfinite, 80)
         Dim n = CountPlays(ev, 400)
         Assert.True(n >= 3)
-        Assert.StartsWith("Next Looped in", InterfaceSystem.InterfaceSystem.GenerateGlobalStatus(DalnoVia.Engine.Engine.WhatTimeIsIt))
+        ' The status is read while the engine changes its lists, so a read can meet a change and is tried again.
+        Assert.True(WaitFor(Function()
+                                Try
+                                    Return InterfaceSystem.InterfaceSystem.GenerateGlobalStatus(DalnoVia.Engine.Engine.WhatTimeIsIt).StartsWith("Next Looped in")
+                                Catch ex As InvalidOperationException
+                                    Return False
+                                End Try
+                            End Function))
         For Each looper In DalnoVia.Engine.Engine.EventLoopers.ToList
             looper.Terminate()
         Next

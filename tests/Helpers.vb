@@ -39,6 +39,7 @@ Module Helpers
         Dim pending As New Queue(Of Action(Of Form))(steps)
         Dim handled As Form = Nothing
         Dim timer As New Timer With {.Interval = 50}
+        DialogTimers.Add(timer)
         AddHandler timer.Tick, Sub()
                                    Dim dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
                                    If dialog Is Nothing OrElse dialog Is handled OrElse pending.Count = 0 Then Exit Sub
@@ -49,14 +50,26 @@ Module Helpers
         timer.Start()
     End Sub
 
+    Private ReadOnly DialogTimers As New List(Of Timer)
+
+    ''' <summary>Drops the steps a test left for dialogs that never opened.</summary>
+    Sub ForgetDialogs()
+        DialogTimers.ForEach(Sub(timer) timer.Stop())
+        DialogTimers.Clear()
+    End Sub
+
     ''' <summary>Types each text into the next dialog's text or file name box, then presses its default button (Yes for a message).</summary>
     Sub Answer(ParamArray texts() As String)
-        OnDialogs(texts.Select(Function(text) CType(Sub(dialog As Form)
-                                                        Dim box = AllControls(dialog).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
-                                                        If box IsNot Nothing Then box.Text = text
-                                                        If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.DialogResult = DialogResult.Yes
-                                                    End Sub, Action(Of Form))).ToArray)
+        OnDialogs(texts.Select(AddressOf Typed).ToArray)
     End Sub
+
+    Function Typed(text As String) As Action(Of Form)
+        Return Sub(dialog As Form)
+                   Dim box = AllControls(dialog).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
+                   If box IsNot Nothing Then box.Text = text
+                   If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.DialogResult = DialogResult.Yes
+               End Sub
+    End Function
 
     Function AllControls(parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
