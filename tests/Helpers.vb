@@ -58,7 +58,7 @@ Module Helpers
         DialogTimers.Clear()
     End Sub
 
-    ''' <summary>Types each text into the next dialog's text or file name box, then presses its default button (Yes for a message).</summary>
+    ''' <summary>Types each text into the next dialog's text or file name box, then presses its default button; a message is answered Yes.</summary>
     Sub Answer(ParamArray texts() As String)
         OnDialogs(texts.Select(AddressOf Typed).ToArray)
     End Sub
@@ -66,8 +66,12 @@ Module Helpers
     Function Typed(text As String) As Action(Of Form)
         Return Sub(dialog As Form)
                    Dim box = AllControls(dialog).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
-                   If box IsNot Nothing Then box.Text = text
-                   If dialog.AcceptButton IsNot Nothing Then dialog.AcceptButton.PerformClick() Else dialog.DialogResult = DialogResult.Yes
+                   If box Is Nothing Then
+                       dialog.DialogResult = DialogResult.Yes
+                   Else
+                       box.Text = text
+                       dialog.AcceptButton.PerformClick()
+                   End If
                End Sub
     End Function
 
