@@ -25,8 +25,14 @@ Public Class AudioTests
         mixer.Inputs(0).Volume = 1 : mixer.Inputs(0).Pan = 1
         mixer.Inputs(1).Volume = 1 : mixer.Inputs(1).Pan = 0
         MainProject.OpenedProject.AudioSetup.Refresh(layout, New List(Of Setup.Audio.AudioSetup.Connection))
-        output.DeviceIndex = 0
-        output.ConnectInputs()
+        ' The output's panel chooses the device, as the audio setup window shows it.
+        Dim panel As New AudioOutputUI(output)
+        Dim host As New Form
+        host.Controls.Add(panel)
+        host.Show()
+        Application.DoEvents()
+        AllControls(panel).OfType(Of ComboBox).ElementAt(1).SelectedIndex = 0
+        host.Close()
 
         Dim ev As New Evt("Song", MainProject.OpenedProject.StartEventList)
         Dim play As New PlayAudio With {.Parent = ev, .Device = player, .Media = New Media(ConstantWav(folder, 0.5, 0.25))}
@@ -79,6 +85,27 @@ Public Class AudioTests
         mixer.AmountOfMainChannels = 1
         mixer.ConnectInputs()
         Assert.Equal(1.0F, mixer.Inputs(0).ChannelsVolumes(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub AStripsControlsSetItsMixerInput()
+        Dim mixer = MixerWithStrips()
+        Dim strip As New ChannelStrip With {.Mixer = mixer, .Input = mixer.Inputs(0)}
+        Dim host As New Form
+        host.Controls.Add(strip)
+        host.Show()
+        Dim boxes = AllControls(strip).OfType(Of CheckBox).ToList
+        boxes(0).Checked = True
+        boxes(1).Checked = True
+        boxes(2).Checked = True
+        AllControls(strip).OfType(Of TrackBar).First.Value = 0
+        Assert.True(mixer.Inputs(0).Mute)
+        Assert.Same(mixer.Inputs(0), mixer.Solo)
+        Assert.True(mixer.Inputs(0).ReversePolarity)
+        Assert.Equal(0, mixer.Inputs(0).Pan)
+        boxes(1).Checked = False
+        Assert.Null(mixer.Solo)
+        host.Close()
     End Sub
 
     <Fact>
