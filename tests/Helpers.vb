@@ -79,6 +79,12 @@ Module Helpers
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    ''' <summary>Runs a menu command as a click on its item does.</summary>
+    Sub Run(item As ToolStripItem)
+        item.PerformClick()
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Presses the button that shows the text.</summary>
     Sub Press(parent As Control, text As String)
         AllControls(parent).OfType(Of Button).First(Function(b) b.Text = text).PerformClick()

@@ -66,11 +66,6 @@ Public Class MainWindowTests
         Next
     End Sub
 
-    Private Sub Run(item As ToolStripItem)
-        item.PerformClick()
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub CopyAndPasteInsertCopiesAfterTheSelection()
         Dim a = Ev(0)

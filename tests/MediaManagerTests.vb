@@ -59,11 +59,6 @@ Public Class MediaManagerTests
         Application.DoEvents()
     End Sub
 
-    Private Sub Run(item As ToolStripItem)
-        item.PerformClick()
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub TheListShowsNamesStatusAndUsageAndFilters()
         File.Delete(Medias(2).FilePath)
