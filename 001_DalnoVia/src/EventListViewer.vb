@@ -610,7 +610,11 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
 
     ''' <summary>Ends the event's playing instances: their actions' PlayEnd, then Evt.PlayEnd.</summary>
     Friend Sub StopEvent(ev As Evt)
-        For Each instance In Engine.Engine.PlayingEvents.Where(Function(i) i.Evt Is ev).ToList
+        Dim instances As List(Of EventPlayingInstance)
+        SyncLock Engine.Engine.QueuesLock
+            instances = Engine.Engine.PlayingEvents.Where(Function(i) i.Evt Is ev).ToList
+        End SyncLock
+        For Each instance In instances
             For Each act In ev.Actions
                 act.PlayEnd()
             Next

@@ -7,7 +7,7 @@ Module Engine
     Private NextActions As New List(Of DelayedAction)
     Private PlannedFlagRaises As New List(Of DelayedFlagRaise)
     Private NextCustomEvents As New List(Of DelayedCustomEvent)
-    Private ReadOnly QueuesLock As New Object
+    Friend ReadOnly QueuesLock As New Object
 
 #Region "Events"
     '======================================================================================================================================================
@@ -110,65 +110,61 @@ Module Engine
     Public Sub EngineTick() 'If timer is manual, run this at 1ms interval
         mastercounter += 1
 
-        ' Plays schedule into these queues and lists from other threads, so they change under one lock.
+        ' Plays schedule into these queues from other threads, so the due heads leave them under
+        ' one lock, and act after it: a handler that waits for the interface never holds it.
+        ' The RunXxxIn methods keep each queue sorted by RunAfter, so only the head is checked. At
+        ' most one item per queue fires per tick, so items due at the same millisecond fire on
+        ' successive ticks.
+        Dim dueaction As DelayedAction = Nothing, duecustomevent As DelayedCustomEvent = Nothing, flag As DelayedFlagRaise = Nothing
         SyncLock QueuesLock
+            If NextActions.Count > 0 AndAlso mastercounter >= NextActions(0).RunAfter Then dueaction = NextActions(0) : NextActions.RemoveAt(0)
+            If NextCustomEvents.Count > 0 AndAlso mastercounter >= NextCustomEvents(0).RunAfter Then duecustomevent = NextCustomEvents(0) : NextCustomEvents.RemoveAt(0)
+            If PlannedFlagRaises.Count > 0 AndAlso mastercounter >= PlannedFlagRaises(0).RunAfter Then flag = PlannedFlagRaises(0) : PlannedFlagRaises.RemoveAt(0)
+        End SyncLock
+
         'Run actions
-        If NextActions.Count > 0 Then
-            ' The RunXxxIn methods keep each queue sorted by RunAfter, so only the head is
-            ' checked. At most one item per queue fires per tick, so items due at the same
-            ' millisecond fire on successive ticks.
-            If mastercounter >= NextActions(0).RunAfter Then
-                ' ChangeType returns Object, so Play is resolved late-bound at run time.
-                Convert.ChangeType(NextActions(0).Action, NextActions(0).Action.GetType).Play()
-                NextActions.RemoveAt(0)
-            End If
+        If dueaction IsNot Nothing Then
+            ' ChangeType returns Object, so Play is resolved late-bound at run time.
+            Convert.ChangeType(dueaction.Action, dueaction.Action.GetType).Play()
         End If
 
         'Run custom events
-        If NextCustomEvents.Count > 0 Then
-            If mastercounter >= NextCustomEvents(0).RunAfter Then
-                Select Case NextCustomEvents(0).EventNumber
-                    Case 0
-                        RaiseEvent Event0(NextCustomEvents(0).ReturnObject)
-                    Case 1
-                        RaiseEvent Event1(NextCustomEvents(0).ReturnObject)
-                    Case 2
-                        RaiseEvent Event2(NextCustomEvents(0).ReturnObject)
-                    Case 3
-                        RaiseEvent Event3(NextCustomEvents(0).ReturnObject)
-                    Case 4
-                        RaiseEvent Event4(NextCustomEvents(0).ReturnObject)
-                    Case 5
-                        RaiseEvent Event5(NextCustomEvents(0).ReturnObject)
-                    Case 6
-                        RaiseEvent Event6(NextCustomEvents(0).ReturnObject)
-                    Case 7
-                        RaiseEvent Event7(NextCustomEvents(0).ReturnObject)
-                    Case 8
-                        RaiseEvent Event8(NextCustomEvents(0).ReturnObject)
-                    Case 9
-                        RaiseEvent Event9(NextCustomEvents(0).ReturnObject)
-                End Select
-                NextCustomEvents.RemoveAt(0)
-            End If
+        If duecustomevent IsNot Nothing Then
+            Select Case duecustomevent.EventNumber
+                Case 0
+                    RaiseEvent Event0(duecustomevent.ReturnObject)
+                Case 1
+                    RaiseEvent Event1(duecustomevent.ReturnObject)
+                Case 2
+                    RaiseEvent Event2(duecustomevent.ReturnObject)
+                Case 3
+                    RaiseEvent Event3(duecustomevent.ReturnObject)
+                Case 4
+                    RaiseEvent Event4(duecustomevent.ReturnObject)
+                Case 5
+                    RaiseEvent Event5(duecustomevent.ReturnObject)
+                Case 6
+                    RaiseEvent Event6(duecustomevent.ReturnObject)
+                Case 7
+                    RaiseEvent Event7(duecustomevent.ReturnObject)
+                Case 8
+                    RaiseEvent Event8(duecustomevent.ReturnObject)
+                Case 9
+                    RaiseEvent Event9(duecustomevent.ReturnObject)
+            End Select
         End If
 
         'Run flag raisings
-        If PlannedFlagRaises.Count > 0 Then
-            If mastercounter >= PlannedFlagRaises(0).RunAfter Then
-                ' The flag leaves the queue before it acts, since ending an event can replay it
-                ' (a loop), which queues a new flag from another thread.
-                Dim flag = PlannedFlagRaises(0)
-                PlannedFlagRaises.RemoveAt(0)
-                Select Case flag.Flag
-                    ' Only the EndOfEvent flag does anything. Its ReturnObject must be an
-                    ' EventPlayingInstance, or DirectCast throws.
-                    Case Flags.EndOfEvent : Dim c = DirectCast(flag.ReturnObject, EventPlayingInstance) : c.Evt.PlayEnd(c)
-                    Case Else : Exit Select
-                End Select
-            End If
+        If flag IsNot Nothing Then
+            ' The flag left the queue before it acts, since ending an event can replay it
+            ' (a loop), which queues a new flag from another thread.
+            Select Case flag.Flag
+                ' Only the EndOfEvent flag does anything. Its ReturnObject must be an
+                ' EventPlayingInstance, or DirectCast throws.
+                Case Flags.EndOfEvent : Dim c = DirectCast(flag.ReturnObject, EventPlayingInstance) : c.Evt.PlayEnd(c)
+                Case Else : Exit Select
+            End Select
         End If
-        End SyncLock
 
         If mastercounter Mod My.Settings.InterfaceRefreshInterval = 0 Then
             ' This runs on a pool thread. The list is cleared only after the RefreshInterface
@@ -267,9 +263,11 @@ Module Engine
         ' EventLoopers and JustFinishedEvents are shared by reference, so a later refresh clearing
         ' JustFinishedEvents empties this report too. Playing events are copied one by one.
         nes.EventLoopers = EventLoopers
-        For Each eventinstance In PlayingEvents
-            nes.EventsPlaying.Add(eventinstance)
-        Next
+        SyncLock QueuesLock
+            For Each eventinstance In PlayingEvents
+                nes.EventsPlaying.Add(eventinstance)
+            Next
+        End SyncLock
         nes.JustFinishedEvents = JustFinishedEvents
         Return nes
     End Function
@@ -283,24 +281,30 @@ Module Engine
     End Function
 
     Public Function FindPlayingInstanceOfEvt(Evt As Evt) As EventPlayingInstance
-        For Each n As EventPlayingInstance In PlayingEvents
-            If n.Evt Is Evt Then Return n
-        Next
+        SyncLock QueuesLock
+            For Each n As EventPlayingInstance In PlayingEvents
+                If n.Evt Is Evt Then Return n
+            Next
+        End SyncLock
         Return Nothing
     End Function
 
     Public Function FindPlayingInstanceOfEvt(Evt As Evt, PlayID As Integer) As EventPlayingInstance
-        For Each n As EventPlayingInstance In PlayingEvents
-            If n.Evt Is Evt And n.PlayID = PlayID Then Return n
-        Next
+        SyncLock QueuesLock
+            For Each n As EventPlayingInstance In PlayingEvents
+                If n.Evt Is Evt And n.PlayID = PlayID Then Return n
+            Next
+        End SyncLock
         Return Nothing
     End Function
 
     Public Function HowManyInstancesAreBeingPlayed(Evt As Evt) As Integer
         Dim i As Integer = 0
-        For Each n As EventPlayingInstance In PlayingEvents
-            If n.Evt Is Evt Then i += 1
-        Next
+        SyncLock QueuesLock
+            For Each n As EventPlayingInstance In PlayingEvents
+                If n.Evt Is Evt Then i += 1
+            Next
+        End SyncLock
         Return i
     End Function
 #End Region

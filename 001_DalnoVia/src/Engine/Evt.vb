@@ -273,6 +273,7 @@ Public Class Evt
 
     Public Sub PlayEnd(ByVal Instance As EventPlayingInstance)
         Dim hasMoreInstances As Boolean = False
+        SyncLock Engine.QueuesLock
         For Each instance2 In Engine.PlayingEvents
             ' The ending instance is excluded by reference. Any other running instance of this
             ' event keeps the status at Playing, and Finished is raised either way.
@@ -280,6 +281,7 @@ Public Class Evt
                 hasMoreInstances = True
             End If
         Next
+        End SyncLock
 
         If hasMoreInstances Then
             Status = EventStatus.Playing
