@@ -45,6 +45,17 @@ Public Class listeditor
         End Get
     End Property
 
+    ''' <summary>Moves the selected item one place up or down, never past either end (ordereditor uses it too).</summary>
+    Friend Shared Sub MoveSelected(items As ListBox, up As Boolean)
+        Dim i = items.SelectedIndex
+        Dim j = If(up, i - 1, i + 1)
+        If i < 0 OrElse j < 0 OrElse j >= items.Items.Count Then Exit Sub
+        Dim item = items.Items(i)
+        items.Items.RemoveAt(i)
+        items.Items.Insert(j, item)
+        items.SelectedIndex = j
+    End Sub
+
     Private Sub Command(sender As Object, e As EventArgs)
         Dim i = Items.SelectedIndex
         Select Case sender.Text
@@ -53,12 +64,7 @@ Public Class listeditor
             Case "Cancel"
                 DialogResult = DialogResult.Cancel
             Case "Up", "Down"
-                Dim j = If(sender.Text = "Up", i - 1, i + 1)
-                If i < 0 OrElse j < 0 OrElse j >= Items.Items.Count Then Exit Sub
-                Dim item = Items.Items(i)
-                Items.Items.RemoveAt(i)
-                Items.Items.Insert(j, item)
-                Items.SelectedIndex = j
+                MoveSelected(Items, sender.Text = "Up")
             Case "Remove"
                 If i >= 0 Then Items.Items.RemoveAt(i)
             Case "Delete"

@@ -47,19 +47,13 @@ Public Class ordereditor
     End Property
 
     Private Sub Command(sender As Object, e As EventArgs)
-        Dim i = Items.SelectedIndex
         Select Case sender.Text
             Case "OK"
                 DialogResult = DialogResult.OK
             Case "Cancel"
                 DialogResult = DialogResult.Cancel
             Case Else
-                Dim j = If(sender.Text = "Up", i - 1, i + 1)
-                If i < 0 OrElse j < 0 OrElse j >= Items.Items.Count Then Exit Sub
-                Dim item = Items.Items(i)
-                Items.Items.RemoveAt(i)
-                Items.Items.Insert(j, item)
-                Items.SelectedIndex = j
+                listeditor.MoveSelected(Items, sender.Text = "Up")
         End Select
     End Sub
 End Class
