@@ -257,11 +257,56 @@ Public Class MainWindowTests
         Assert.Same(imported, imported.Events(0).List)
     End Sub
 
+    ''' <summary>Makes the program's folder as its start does, from the user's application data in a new folder; gives back the one it replaced.</summary>
+    Private Function NewAppFolder() As String
+        Dim previous = DalnoVia.My.MySettings.Default.AppFolder
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", NewFolder())
+        DalnoVia.My.MySettings.Default.AppFolder = ""
+        DalnoVia.SoftwareEnvironment.SoftwareEnvironment.InitializeEnvironment()
+        Return previous
+    End Function
+
+    Private Function Items(menu As ToolStripMenuItem) As List(Of ToolStripItem)
+        Return menu.DropDownItems.Cast(Of ToolStripItem).Skip(2).ToList
+    End Function
+
+    <Fact>
+    Public Sub SavedAndOpenedProjectsAreRecentLatestFirst()
+        Dim settings = DalnoVia.My.MySettings.Default
+        Dim appFolder = NewAppFolder(), recent = settings.RecentProjects, folder = NewFolder()
+        settings.RecentProjects = Nothing
+        Answer(folder & "/one.alb")
+        Run(Window.SaveAsToolStripMenuItem)
+        Answer(folder & "/two.alb")
+        Run(Window.SaveAsToolStripMenuItem)
+        Open(Window.ProjectToolStripMenuItem, Window.OpenRecentToolStripMenuItem)
+        Assert.Equal({"two", "one"}, Items(Window.OpenRecentToolStripMenuItem).Select(Function(i) i.Text))
+        Run(Items(Window.OpenRecentToolStripMenuItem)(1))
+        Dim opened = MainProject.OpenedProject.FilePath, first = settings.RecentProjects(0)
+        settings.AppFolder = appFolder
+        settings.RecentProjects = recent
+        Assert.Equal(folder & "/one.alb", opened)
+        Assert.Equal(opened, first)
+    End Sub
+
+    <Fact>
+    Public Sub AProjectTemplateIsSavedAndAProjectStartsFromIt()
+        Dim appFolder = NewAppFolder()
+        MainProject.OpenedProject.Name = "Show"
+        Answer("Show")
+        Run(Window.SaveAsTemplateToolStripMenuItem1)
+        MainProject.OpenedProject = New Project
+        Open(Window.ProjectToolStripMenuItem, Window.NewFromWorkspaceToolStripMenuItem)
+        Run(Items(Window.NewFromWorkspaceToolStripMenuItem).Single(Function(i) i.Text = "Show"))
+        DalnoVia.My.MySettings.Default.AppFolder = appFolder
+        Assert.Equal("Show", MainProject.OpenedProject.Name)
+        Assert.Equal("A,B,C", Names(MainProject.OpenedProject.StartEventList))
+        Assert.Equal("", MainProject.OpenedProject.FilePath)
+    End Sub
+
     <Fact>
     Public Sub AnEventListTemplateIsSavedAndOpenedAsACopy()
-        Dim appFolder = DalnoVia.My.MySettings.Default.AppFolder
-        DalnoVia.My.MySettings.Default.AppFolder = NewFolder() & "/"
-        Directory.CreateDirectory(DalnoVia.My.MySettings.Default.AppFolder & "Templates/EventLists")
+        Dim appFolder = NewAppFolder()
         Answer("Show")
         Run(Window.SaveAsTemplateToolStripMenuItem)
         Open(Window.EventsListsToolStripMenuItem, Window.OpenTemplateToolStripMenuItem)

@@ -488,10 +488,9 @@ Module Utils
     End Function
 
     Public Sub LoadTemplatesTo(FilePath As String, ByRef List As ToolStripItemCollection, Func As EventHandler, Optional RemoveAllItemsAfterIndex As Integer = -1)
-        ' Any path without a drive letter in its second character, UNC paths included, is taken
-        ' relative to the user profile. The folder is created so GetFiles has something to read,
-        ' and a new folder adds no items.
-        If Mid(FilePath, 2, 1) <> ":" Then FilePath = Environment.GetEnvironmentVariable("USERPROFILE") & "\" & FilePath
+        ' A path that is not rooted is taken relative to the user profile. The folder is created
+        ' so GetFiles has something to read, and a new folder adds no items.
+        If Not IO.Path.IsPathRooted(FilePath) Then FilePath = Environment.GetEnvironmentVariable("USERPROFILE") & "\" & FilePath
         If Not IO.Directory.Exists(FilePath) Then
             IO.Directory.CreateDirectory(FilePath)
         End If
