@@ -1,7 +1,7 @@
 Imports Utilities
 
 Public Class ADFSTests
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "adfs-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "adfs." & Guid.NewGuid().ToString("N"))
 
     Private Function NewFile(Optional name As String = "app.ini") As String
         Directory.CreateDirectory(Folder)
@@ -34,6 +34,16 @@ Public Class ADFSTests
         Assert.Equal("b=c", settings.ReadProperty("a"))
         Assert.Equal("1", settings.ReadProperty("first"))
         Assert.False(settings.Exists("no separator"))
+    End Sub
+
+    <Fact>
+    Public Sub SerializedTextReadsBackWithTheSameNames()
+        Dim written As New ADFS(NewFile(), True)
+        written.SaveProperty("Name", "Show")
+        written.SaveProperty("Version", "2")
+        Dim read As New ADFS(NewFile("copy.ini"), True)
+        read.LoadFromText(written.SerializeProperties())
+        Assert.Equal({"Name", "Version"}, read.Properties.Select(Function(p) p.Name))
     End Sub
 
     <Fact>

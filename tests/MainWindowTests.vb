@@ -463,6 +463,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub TheOrderEditorReordersOnOKOnly()
+        Dim events = List.Events
         For Each button In {"OK", "Cancel"}
             OnDialogs(Sub(dialog)
                           AllControls(dialog).OfType(Of ListBox).Single.SelectedIndex = 2
@@ -472,6 +473,27 @@ Public Class MainWindowTests
             Run(Window.EditEventsOrderToolStripMenuItem)
             Assert.Equal("A,C,B", Names())
         Next
+        Assert.Same(events, List.Events)
+        ClickRow(Ev(1))
+        Assert.Same(Ev(1), Window.EventListViewer1.GetSelectedObjects.Single)
+    End Sub
+
+    <Fact>
+    Public Sub SelectAllTakesEachShownRowOnceAndFillsTheEditRow()
+        SelectObjects(Ev(0))
+        Run(Window.DuplicateElementAsReferenceToolStripMenuItem)
+        Run(Window.SelectAllToolStripMenuItem)
+        Assert.Equal(8, Window.EventListViewer1.GetSelectedObjects.Count)
+        Assert.Equal("<Multiple elements selected>", EditRow(EventListViewer.ColumnsTypes.ObjName).Text)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTheSelectedEventLeavesTheEventCommandsDisabled()
+        SelectObjects(Ev(1))
+        Run(Window.DeleteEventToolStripMenuItem)
+        Assert.Equal("A,C", Names())
+        Assert.False(Window.NewEventBeforeToolStripMenuItem.Enabled)
+        Assert.False(Window.DeleteElementToolStripMenuItem.Enabled)
     End Sub
 
     <Fact>

@@ -74,10 +74,12 @@ Public Class MediaManagerTests
 
     <Fact>
     Public Sub MediaAndMediaListsAreImportedAndExported()
-        Dim extra = WavNamed(NewFolder(), "extra")
+        Dim extra = Path.ChangeExtension(WavNamed(NewFolder(), "extra"), Nothing)
+        File.Move(extra & ".wav", extra)
         Answer(extra)
         Run(Manager.ImportMediaToolStripMenuItem)
         Assert.Equal(extra, MainProject.OpenedProject.MediaList.Last.FilePath)
+        Assert.Equal("extra", MainProject.OpenedProject.MediaList.Last.Name)
         Dim list = Path.Combine(Folder, "media.txt")
         Answer(list)
         Run(Manager.ExportMediaListToolStripMenuItem)
@@ -152,6 +154,18 @@ Public Class MediaManagerTests
     End Sub
 
     <Fact>
+    Public Sub AnsweringNoForSeveralFilesMovesAndCopiesEachToItsChosenPath()
+        For Each item In {Manager.MoveToToolStripMenuItem, Manager.CopyToToolStripMenuItem}
+            Dim first = Path.Combine(NewFolder(), "one.wav"), second = Path.Combine(NewFolder(), "two.wav")
+            SelectMedia(Medias(1))
+            Row(Medias(2)).Selected = True
+            OnDialogs(Typed(first), Sub(dialog) dialog.DialogResult = DialogResult.No, Typed(second))
+            Run(item)
+            Assert.True(File.Exists(first) And File.Exists(second))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub UnusedMediaAreClearedDeletingMediaKeepsTheirFilesDeletingFilesErasesThem()
         Answer("")
         Run(Manager.ClearAllUnusedMediaToolStripMenuItem)
@@ -172,6 +186,10 @@ Public Class MediaManagerTests
 
     <Fact>
     Public Sub TheDetailPanelEditsNameAndCommentAndOpensTheActionThatUsesTheMedia()
+        SelectMedia(Medias(0))
+        Row(Medias(1)).Selected = True
+        Application.DoEvents()
+        Assert.Equal("drums", Medias(0).Name)
         SelectMedia(Medias(0))
         Manager.TextBox1.Text = "Drum loop"
         Manager.TextBox2.Text = "from the rehearsal"

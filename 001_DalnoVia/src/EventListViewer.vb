@@ -277,7 +277,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
         Dim brushtext As New SolidBrush(Color.White)
         ' The selection is rebuilt by object reference against the new rows. Objects no longer in
         ' the list drop out, and kept ones point at the fresh LocatedObject instances that later
-        ' Is comparisons need.
+        ' Is comparisons need. A changed selection is reported.
         Dim NewSelectedObjectsList As New List(Of LocatedObject) 'Corrige le fait que les objets puissent disparaitre de la liste si la resource est retirée
 
         For Each ev In StartEventList.Events
@@ -287,6 +287,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
             For Each sel In SelectedObjects
                 If (sel.Obj Is ev) Then
                     NewSelectedObjectsList.Add(ThisEvLO)
+                    Exit For
                 End If
             Next
             YPos += heightevent
@@ -300,6 +301,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                     For Each sel In SelectedObjects
                         If (sel.Obj Is a) Then
                             NewSelectedObjectsList.Add(ThisActLO)
+                            Exit For
                         End If
                     Next
                     YPos += heightaction
@@ -307,11 +309,13 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
             End If
 
         Next
+        Dim SelectionChanged As Boolean = NewSelectedObjectsList.Count <> SelectedObjects.Count
         SelectedObjects = NewSelectedObjectsList
         RefreshLines(DisplayedObjects)
         ' The header is painted after the rows so that rows scrolled under it are hidden.
         GlobalGfx.DrawImage(columnheaders, 0, 0)
         PBox.Refresh()
+        If SelectionChanged Then RaiseEvent SelectedObjectsChanged(GetSelectedObjects)
     End Sub
     Private GlobalGfx As Graphics
     Private DrawerBusy As Boolean = False
@@ -1156,7 +1160,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
         ' they are shown.
         DrawList()
         RaiseEvent SelectedObjectsChanged(GetSelectedObjects)
-
+        RefreshEditionPanel()
     End Sub
 #End Region
 

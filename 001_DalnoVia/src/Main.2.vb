@@ -502,6 +502,7 @@ Partial Public Class Main
         Dim ed As New ordereditor(EventListViewer1.StartEventList.Events)
         ed.ShowDialog()
         EventListViewer1.StartEventList.Events = ed.InitialList
+        EventListViewer1.DrawList()
     End Sub
 
 #End Region

@@ -287,9 +287,9 @@ Public Class mediamanager
                 End If
             End If
 
-            ' An empty destination uses the exact path from the dialog, including a file name
-            ' changed there.
-            If destination = "" Then
+            ' An empty destination, or "-1", uses the exact path from the dialog, including a file
+            ' name changed there.
+            If destination = "" Or destination = "-1" Then
                 File.Move(a.Tag.Filepath, SaveFileDialog1.FileName)
                 a.Tag.Filepath = SaveFileDialog1.FileName
             Else
@@ -330,7 +330,7 @@ Public Class mediamanager
                 End If
             End If
 
-            If destination = "" Then
+            If destination = "" Or destination = "-1" Then
                 IO.File.Copy(a.Tag.Filepath, SaveFileDialog1.FileName)
             Else
                 IO.File.Copy(a.Tag.Filepath, destination + "\" + a.Tag.Filename)
@@ -392,7 +392,7 @@ Public Class mediamanager
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
-        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        If ListView1.SelectedItems.Count <> 1 Then Exit Sub
 
         ListView1.SelectedItems(0).Tag.Name = TextBox1.Text
         ' SubItems(1) is the Name column. It is updated in place rather than through RefreshList,
@@ -419,7 +419,7 @@ Public Class mediamanager
     End Sub
 
     Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
-        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        If ListView1.SelectedItems.Count <> 1 Then Exit Sub
         ListView1.SelectedItems(0).Tag.Comment = TextBox2.Text
     End Sub
 

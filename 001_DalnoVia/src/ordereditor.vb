@@ -1,8 +1,8 @@
 Imports DalnoVia.Engine
 
 ''' <summary>
-''' Reorders event lists or events, shown by name. InitialList gives the same objects in the new
-''' order after OK, the original list otherwise.
+''' Reorders event lists or events, shown by name. OK puts the new order into the given list
+''' itself, which InitialList gives back.
 ''' </summary>
 Public Class ordereditor
     Inherits Form
@@ -37,18 +37,17 @@ Public Class ordereditor
 
     Public ReadOnly Property InitialList As Object
         Get
-            If DialogResult <> DialogResult.OK Then Return Original
-            Dim result As IList = Activator.CreateInstance(Original.GetType)
-            For Each o In Items.Items
-                result.Add(o)
-            Next
-            Return result
+            Return Original
         End Get
     End Property
 
     Private Sub Command(sender As Object, e As EventArgs)
         Select Case sender.Text
             Case "OK"
+                Original.Clear()
+                For Each o In Items.Items
+                    Original.Add(o)
+                Next
                 DialogResult = DialogResult.OK
             Case "Cancel"
                 DialogResult = DialogResult.Cancel

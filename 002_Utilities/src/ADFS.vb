@@ -44,7 +44,7 @@ Public Class ADFS
     End Sub
 
     Public Sub LoadFromText(values As String)
-        LoadFromText(values.Split(vbCr))
+        LoadFromText(values.Split({vbCrLf, vbCr, vbLf}, StringSplitOptions.None))
     End Sub
 
     Public Sub LoadFromText(values As String())
@@ -98,8 +98,8 @@ Public Class ADFS
         Dim Temp As String = ""
         Dim ext As String = ""
         ' For example, "app.ini" becomes "app-backup1.ini", or "app-backup2.ini" if that already
-        ' exists. A path with no dot gets "-backup1" appended.
-        If InStr(Path, ".") = 0 Then
+        ' exists. A file name with no dot (in a folder that may hold one) gets "-backup1" appended.
+        If InStrRev(Path, ".") <= Math.Max(InStrRev(Path, "\"), InStrRev(Path, "/")) Then
             Temp = Path + "-backup"
         Else
             Temp = Mid(Path, 1, InStrRev(Path, ".") - 1) + "-backup"

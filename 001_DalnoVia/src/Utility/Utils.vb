@@ -238,7 +238,8 @@ Module Utils
     Public Function GetFileName(FilePath As String, Optional WithExtension As Boolean = False) As String
         Dim Temp As String = Mid(FilePath, Math.Max(InStrRev(FilePath, "\"), InStrRev(FilePath, "/")) + 1)
         If WithExtension Then Return Temp
-        ' Only the last extension is removed: "a.b.wav" gives "a.b".
+        ' Only the last extension is removed: "a.b.wav" gives "a.b"; a name without a dot comes whole.
+        If InStrRev(Temp, ".") = 0 Then Return Temp
         Return Mid(Temp, 1, InStrRev(Temp, ".") - 1)
     End Function
     Public Function GetExtension(FilePath As String) As String
