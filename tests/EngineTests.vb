@@ -90,6 +90,21 @@ Public Class EngineTests
     End Sub
 
     <Fact>
+    Public Sub AFinishedEventIsInOneReportAndStaysInIt()
+        Dim ev = NewEvent(0, 20)
+        DalnoVia.Engine.Engine.Play(ev)
+        Dim report As EngineStatus = Nothing
+        Assert.True(WaitFor(Function()
+                                Dim latest = DalnoVia.Engine.Engine.WhatsHappening
+                                If latest.JustFinishedEvents.Any(Function(i) i.Evt Is ev) Then report = latest
+                                Return report IsNot Nothing
+                            End Function))
+        Threading.Thread.Sleep(3 * DalnoVia.My.MySettings.Default.InterfaceRefreshInterval)
+        Assert.Contains(report.JustFinishedEvents, Function(i) i.Evt Is ev)
+        Assert.DoesNotContain(DalnoVia.Engine.Engine.WhatsHappening.JustFinishedEvents, Function(i) i.Evt Is ev)
+    End Sub
+
+    <Fact>
     Public Sub ADuplicatedListOwnsItsEvents()
         Dim ev = NewEvent(0, 100)
         Dim copy = Utils.Clone(MainProject.OpenedProject.StartEventList)

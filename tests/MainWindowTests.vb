@@ -426,6 +426,48 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub AStoppedEventPlaysNothingItHadQueued()
+        Dim player As New AudioPlayer With {.Name = "Player"}
+        Ev(0).Actions(0).Length = 300
+        Ev(0).Actions.Add(New PlayAudio With {.Parent = Ev(0), .Device = player, .Media = New Media(ConstantWav(NewFolder(), 0.1, 0.1))})
+        Window.editmodebtn.PerformClick()
+        ClickIcon(1, 3)
+        Assert.True(WaitFor(Function() DalnoVia.Engine.Engine.FindPlayingInstanceOfEvt(Ev(0)) IsNot Nothing))
+        ClickIcon(2, 3)
+        Threading.Thread.Sleep(500)
+        Window.editmodebtn.PerformClick()
+        Assert.False(player.IsPlaying)
+    End Sub
+
+    <Fact>
+    Public Sub StopEndsAnEndlessLoop()
+        Ev(0).Actions(0).Length = 50
+        Ev(0).LoopEvent = Evt.LoopMode.LoopInfinite
+        Window.editmodebtn.PerformClick()
+        ClickIcon(1, 3)
+        Assert.True(WaitFor(Function() DalnoVia.Engine.Engine.EventLoopers.Any(Function(l) l.EvtToLoop Is Ev(0) AndAlso l.CurrentLoopNumber > 2)))
+        ClickIcon(2, 3)
+        Threading.Thread.Sleep(200)
+        Window.editmodebtn.PerformClick()
+        Assert.Null(DalnoVia.Engine.Engine.FindPlayingInstanceOfEvt(Ev(0)))
+        Assert.DoesNotContain(DalnoVia.Engine.Engine.EventLoopers, Function(l) l.EvtToLoop Is Ev(0))
+    End Sub
+
+    <Fact>
+    Public Sub AContinuousListPreloadsTheNextEventWhenOneStarts()
+        Window.editmodebtn.PerformClick()
+        For Each continuous In {False, True}
+            Run(Window.ContinuousModeToolStripMenuItem)
+            Assert.Equal(continuous, List.IsContinuous)
+            ClickIcon(1, 3)
+            Assert.True(WaitFor(Function() DalnoVia.Engine.Engine.FindPlayingInstanceOfEvt(Ev(0)) IsNot Nothing))
+            Assert.Equal(continuous, WaitFor(Function() Ev(1).Status = Evt.EventStatus.Preloaded))
+            ClickIcon(2, 3)
+        Next
+        Window.editmodebtn.PerformClick()
+    End Sub
+
+    <Fact>
     Public Sub TheEditRowSetsDevicesLoopsCuesAndOrder()
         Dim player As New AudioPlayer With {.Name = "Player"}
         MainProject.OpenedProject.AudioSetup.Devices.Add(New DalnoVia.Setup.Audio.AudioSetup.DeviceConnections(player))

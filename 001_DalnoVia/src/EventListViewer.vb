@@ -612,12 +612,14 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
         End Select
     End Sub
 
-    ''' <summary>Ends the event's playing instances: their actions' PlayEnd, then Evt.PlayEnd.</summary>
+    ''' <summary>Ends the event's loop, what its plays still have queued and its playing instances: their actions' PlayEnd, then Evt.PlayEnd.</summary>
     Friend Sub StopEvent(ev As Evt)
         Dim instances As List(Of EventPlayingInstance)
         SyncLock Engine.Engine.QueuesLock
             instances = Engine.Engine.PlayingEvents.Where(Function(i) i.Evt Is ev).ToList
         End SyncLock
+        Engine.Engine.EventLoopers.Where(Function(l) l.EvtToLoop Is ev).ToList.ForEach(Sub(l) l.Terminate())
+        Engine.Engine.ForgetQueued(ev)
         For Each instance In instances
             For Each act In ev.Actions
                 act.PlayEnd()

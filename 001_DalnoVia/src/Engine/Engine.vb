@@ -167,11 +167,9 @@ Module Engine
         End If
 
         If mastercounter Mod My.Settings.InterfaceRefreshInterval = 0 Then
-            ' This runs on a pool thread. The list is cleared only after the RefreshInterface
-            ' handlers return, so each finished instance is reported until the next refresh.
+            ' This runs on a pool thread.
             Task.Run(Sub()
                          RaiseEvent RefreshInterface(mastercounter)
-                         JustFinishedEvents.Clear()
                      End Sub)
         End If
 
@@ -244,6 +242,13 @@ Module Engine
 
     End Sub
 
+    ''' <summary>Drops what the event's plays still have queued: its delayed actions and end flags.</summary>
+    Friend Sub ForgetQueued(Evt As Evt)
+        SyncLock QueuesLock
+            NextActions.RemoveAll(Function(queued) Evt.Actions.Contains(queued.Action))
+            PlannedFlagRaises.RemoveAll(Function(queued) TypeOf queued.ReturnObject Is EventPlayingInstance AndAlso CType(queued.ReturnObject, EventPlayingInstance).Evt Is Evt)
+        End SyncLock
+    End Sub
 
 #End Region
 
@@ -260,15 +265,17 @@ Module Engine
     Public Function WhatsHappening() As EngineStatus
         Dim nes As New EngineStatus
         nes.TimeOfReport = WhatTimeIsIt
-        ' EventLoopers and JustFinishedEvents are shared by reference, so a later refresh clearing
-        ' JustFinishedEvents empties this report too. Playing events are copied one by one.
+        ' EventLoopers is shared by reference. Playing events are copied one by one, and the
+        ' instances finished since the last report are handed over and leave the engine's list,
+        ' so each is reported once, in the same report as the playing ones.
         nes.EventLoopers = EventLoopers
         SyncLock QueuesLock
             For Each eventinstance In PlayingEvents
                 nes.EventsPlaying.Add(eventinstance)
             Next
+            nes.JustFinishedEvents = JustFinishedEvents.ToList
+            JustFinishedEvents.Clear()
         End SyncLock
-        nes.JustFinishedEvents = JustFinishedEvents
         Return nes
     End Function
 
@@ -323,6 +330,12 @@ Module Engine
             PlayingEvents.Add(EventInstance)
         End SyncLock
         RaiseEvent EventPlaying(EventInstance, timebase)
+        ' In a continuous list, the next event is preloaded as this one starts.
+        Dim list = EventInstance.Evt.List
+        If list?.IsContinuous Then
+            Dim nextindex = list.Events.IndexOf(EventInstance.Evt) + 1
+            If nextindex < list.Events.Count Then Preload(list.Events(nextindex))
+        End If
     End Sub
 
     Public Sub EventFinished_Back(EventInstance As EventPlayingInstance, timebase As ULong)
