@@ -57,6 +57,22 @@ Public Class AudioTests
     End Sub
 
     <Fact>
+    Public Sub AnEffectConnectedAfterTheMixerItFeedsPassesSoundAtTheFirstApply()
+        Dim player As New AudioPlayer
+        Dim mixer As New AudioMixer With {.AmountOfInputs = 2}
+        Dim fx As New AudioFX
+        Dim layout = Setup(player, mixer, fx)
+        Connect(layout(0), 0, layout(2), 0)
+        Connect(layout(0), 1, layout(2), 1)
+        Connect(layout(2), 0, layout(1), 0)
+        Connect(layout(2), 1, layout(1), 1)
+        MainProject.OpenedProject.AudioSetup.Refresh(layout, New List(Of Setup.Audio.AudioSetup.Connection))
+        mixer.Inputs(0).Volume = 1
+        player.Play(player.Load(New Media(ConstantWav(NewFolder(), 0.5, 0.5))))
+        Assert.True(Levels(New SampleProviders.ChannelSeparatorConnector(mixer.OutputCS, 0), 1000)(0) > 0.1)
+    End Sub
+
+    <Fact>
     Public Sub PanFollowsTheBandsOfTheMainChannels()
         Dim mixer = MixerWithStrips()
         mixer.Inputs(0).Pan = 0.25F

@@ -16,14 +16,28 @@ Public Class AudioFX
     Public Property OutputCS As ChannelSeparator Implements AudioDevice.OutputCS
     Public Property ConnectionsInstance As DeviceConnections Implements AudioDevice.ConnectionsInstance
 
+    ''' <summary>One mono feed per input. The output reads them from creation, as a mixer's does, so
+    ''' devices connected to it before or after it read the same output.</summary>
+    Private ReadOnly Feeds As New List(Of MixingSampleProvider)
+
+    Public Sub New()
+        For i = 0 To AmountOfInputs - 1
+            Feeds.Add(New MixingSampleProvider(NAudio.Wave.WaveFormat.CreateIeeeFloatWaveFormat(My.Settings.AudioSampleRate, 1)) With {.ReadFully = True})
+        Next
+        OutputCS = New ChannelSeparator(New MultiplexingSampleProvider(Feeds, AmountOfOutputs))
+    End Sub
+
     ''' <summary>
-    ''' No effect is defined, so the inputs pass through, input i to output i.
+    ''' No effect is defined, so the inputs pass through, input i to output i. Only what feeds each
+    ''' input changes; the connectors read before are let go.
     ''' </summary>
     Public Sub ConnectInputs() Implements AudioDevice.ConnectInputs
-        Dim Sources As New List(Of NAudio.Wave.ISampleProvider)
         For i = 0 To AmountOfInputs - 1
-            Sources.Add(Setup.Audio.AudioSetup.GetCSCForInChannel(Me, i))
+            For Each connector In Feeds(i).MixerInputs.OfType(Of ChannelSeparatorConnector).ToList
+                connector.Dispose()
+            Next
+            Feeds(i).RemoveAllMixerInputs()
+            Feeds(i).AddMixerInput(Setup.Audio.AudioSetup.GetCSCForInChannel(Me, i))
         Next
-        OutputCS = New ChannelSeparator(New MultiplexingSampleProvider(Sources, AmountOfOutputs))
     End Sub
 End Class

@@ -17,13 +17,14 @@ Public Class ChannelStrip
     Private WithEvents MuteBox As New CheckBox With {.Text = "M", .Appearance = Appearance.Button, .Width = 48}
     Private WithEvents SoloBox As New CheckBox With {.Text = "S", .Appearance = Appearance.Button, .Width = 48}
     Private WithEvents PolarityBox As New CheckBox With {.Text = "Ø", .Appearance = Appearance.Button, .Width = 48}
-    Private ReadOnly Levels As New FlowLayoutPanel With {.Width = 48, .Height = 200}
-    Private WithEvents Fader1 As New Fader With {.Width = 30, .Height = 200, .DisplayVumeter = False}
-    Private ReadOnly VuMeter1 As New VuMeter With {.Width = 10, .Height = 200}
+    ' The fader's knob reaches 44 px; fader and meter sit side by side without margins.
+    Private ReadOnly Levels As New FlowLayoutPanel With {.Width = 56, .Height = 200, .Margin = New Padding(0)}
+    Private WithEvents Fader1 As New Fader With {.Width = 44, .Height = 200, .DisplayVumeter = False, .Margin = New Padding(0)}
+    Private ReadOnly VuMeter1 As New VuMeter With {.Width = 10, .Height = 200, .Margin = New Padding(0)}
 
     Public Sub New()
-        MinimumSize = New Size(50, 0)
-        Width = 50
+        MinimumSize = New Size(58, 0)
+        Width = 58
         Levels.Controls.AddRange({Fader1, VuMeter1})
         Layout.Controls.AddRange({NameLabel, PanBar, WidthBar, MuteBox, SoloBox, PolarityBox, Levels})
         Controls.Add(Layout)
