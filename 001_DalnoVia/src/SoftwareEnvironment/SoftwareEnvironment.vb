@@ -8,9 +8,9 @@ Module SoftwareEnvironment
 
         'Structure de base
         If My.Settings.AppFolder = "" Then
-            ' Cutting after the last "\" or "/" keeps the parent folder with its trailing separator,
-            ' so "A\B\C" becomes "A\B\". The folders below are created only when AppFolder is empty.
-            My.Settings.AppFolder = Mid(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, 1, Math.Max(InStrRev(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "\"), InStrRev(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "/")))
+            ' The parent folder with its trailing separator, so "A\B\C" becomes "A\B\". The folders
+            ' below are created only when AppFolder is empty.
+            My.Settings.AppFolder = Utility.Utils.GetFolder(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData) & IO.Path.DirectorySeparatorChar
             System.IO.Directory.CreateDirectory(My.Settings.AppFolder + "Templates\Projects")
             System.IO.Directory.CreateDirectory(My.Settings.AppFolder + "Templates\EventLists")
             System.IO.Directory.CreateDirectory(My.Settings.AppFolder + "Templates\Events")
