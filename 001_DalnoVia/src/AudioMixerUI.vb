@@ -84,6 +84,7 @@ Public Class AudioMixerUI
         ' reaching Device.
         NumericUpDown3.Value = Device.AmountOfMainChannels
         NumericUpDown3.Maximum = Device.AmountOfOutputs
+        NumericUpDown4.Value = Device.OutputsContour
 
         'Set up multichannel inputs
         RefreshMultichannelInputList()
@@ -133,6 +134,8 @@ Public Class AudioMixerUI
         If bypass Then Exit Sub
         Device.AmountOfInputs = NumericUpDown1.Value
         RaiseEvent DeviceInputNumberChanged(Device, Device.AmountOfInputs)
+        RefreshMultichannelInputList()
+        RefreshInputsChannels()
         RefreshInputNames()
     End Sub
 
@@ -169,8 +172,10 @@ Public Class AudioMixerUI
 
     Public Sub DrawOutputContourIllustration()
         If bypass Then Exit Sub
-        ' A redraw already running makes further calls return without drawing.
+        ' A redraw already running makes further calls return without drawing, and so does an
+        ' empty picture box, which can hold no bitmap.
         If rendering Then Exit Sub
+        If PictureBox1.Width = 0 Or PictureBox1.Height = 0 Then Exit Sub
         rendering = True
 
         'Draw
@@ -208,6 +213,8 @@ Public Class AudioMixerUI
             offset += g.MeasureString("Output " & i + 1, pb).Width + 10
         Next
 
+        g.Dispose()
+        PictureBox1.Image?.Dispose()
         PictureBox1.Image = bm
         rendering = False
     End Sub
@@ -348,6 +355,7 @@ Public Class AudioMixerUI
             Device.ExpandInput(mics(i))
         Next
         ListBox1.Items.Clear()
+        RefreshInputNames()
     End Sub
 
     Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
@@ -360,6 +368,7 @@ Public Class AudioMixerUI
             Device.ExpandInput(Device.MultichannelInputs(ListBox1.SelectedIndices(i)))
         Next
         RefreshMultichannelInputList()
+        RefreshInputNames()
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
@@ -418,6 +427,7 @@ Public Class AudioMixerUI
             End If
         Next
         RefreshMultichannelInputList()
+        RefreshInputNames()
     End Sub
 
     Public Sub RefreshInputNames()

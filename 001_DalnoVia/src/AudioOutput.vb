@@ -110,10 +110,10 @@ Public Class AudioOutput
     Public Event VolumeChanged As VolumeChangedEventHandler
     Public Property Latency As Integer = 50
     Public Sub ConnectInputs() Implements AudioDevice.ConnectInputs
-        ' Needs a device already set through DeviceIndex. Init then runs again and restarts
-        ' playback.
+        ' Needs a device already set through DeviceIndex. Init runs again only when the channel
+        ' count changed, since a playing WaveOut or WASAPI device refuses a second Init.
         If Not IsInitialized Then Exit Sub
-        If Not Init() Then Exit Sub
+        If ChannelsTopOfChainIsInitializedFor <> AmountOfInputs AndAlso Not Init() Then Exit Sub
         Dim tSamp As New List(Of ISampleProvider)
         For i As Integer = 0 To AmountOfInputs - 1
             tSamp.Add(Setup.Audio.AudioSetup.GetCSCForInChannel(Me, i))

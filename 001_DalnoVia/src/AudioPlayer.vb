@@ -33,7 +33,8 @@ Public Class AudioPlayer
     Public Event PlaybackStopped(ByVal AudioPlayer As AudioPlayer, ByVal MediaPlayingInstance As MediaPlayingInstance)
     Public Class MediaPlayingInstance
         Public AFR As AudioFileReader
-        Public Resampler As MediaFoundationResampler
+        ' What the mixer is given and reports back: the resampler read as samples.
+        Public Resampler As ISampleProvider
         Public Media As Media
         Public Status As MediaPlayingInstanceStatus = MediaPlayingInstanceStatus.Unset
         Public Enum MediaPlayingInstanceStatus
@@ -107,7 +108,7 @@ Public Class AudioPlayer
         ' Resampled to the mixer's sample rate and channel count, because the mixer accepts only
         ' inputs that match its own format.
         Dim tResampler As New MediaFoundationResampler(tSource, WaveFormat)
-        Dim mpi As New MediaPlayingInstance With {.AFR = tAFR, .Media = media, .Resampler = tResampler}
+        Dim mpi As New MediaPlayingInstance With {.AFR = tAFR, .Media = media, .Resampler = tResampler.ToSampleProvider}
         If media.Status = Media.MediaStatus.Online Then
             mpi.Status = MediaPlayingInstance.MediaPlayingInstanceStatus.Ready
         Else
@@ -117,7 +118,11 @@ Public Class AudioPlayer
         Return mpi
     End Function
     Public Sub Play(ByVal MediaPlayingInstance As MediaPlayingInstance)
-        If Mode = AudioPlayerModes.SingleWithStopAtPlay Then StopAll()
+        If Mode = AudioPlayerModes.SingleWithStopAtPlay Then
+            StopAll()
+            ' The instance played stays listed, so pause, seek, stop and its end still find it.
+            MediaPlayingInstances.Add(MediaPlayingInstance)
+        End If
         MediaPlayingInstance.Status = MediaPlayingInstance.MediaPlayingInstanceStatus.Playing
         Mixer.AddMixerInput(MediaPlayingInstance.Resampler)
     End Sub
@@ -130,8 +135,8 @@ Public Class AudioPlayer
     End Sub
     Public Sub Pause()
         ' Only instances that are feeding the mixer right now are marked Paused, so Play() brings
-        ' back just those.
-        For Each inp As ISampleProvider In Mixer.MixerInputs
+        ' back just those. A copy is walked, since the audio thread removes inputs that end.
+        For Each inp As ISampleProvider In Mixer.MixerInputs.ToArray
             For Each mpi As MediaPlayingInstance In MediaPlayingInstances
                 If mpi.Resampler Is inp Then
                     mpi.Status = MediaPlayingInstance.MediaPlayingInstanceStatus.Paused

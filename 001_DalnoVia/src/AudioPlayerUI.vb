@@ -90,7 +90,11 @@ Public Class AudioPlayerUI
 
         ElseIf Device.AmountOfOutputs > NumericUpDown1.Value Then
             'decrease
-            If MsgBox("Reduce outputs number ? Are you sure ?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return
+            If MsgBox("Reduce outputs number ? Are you sure ?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                ' The box goes back to the device's count.
+                bypass = True : NumericUpDown1.Value = Device.AmountOfOutputs : bypass = False
+                Return
+            End If
             Device.AmountOfOutputs = NumericUpDown1.Value
         End If
         RaiseEvent DeviceOutputNumberChanged(Device, Device.AmountOfOutputs)

@@ -277,9 +277,10 @@ Public Class AudioSetupWindow
     Private Sub DeviceNameChanged(Device As AudioDevice, NewName As String)
         ' Redraws so the box on the diagram shows the new name.
         DeviceConnector1.Draw(Nothing, Nothing)
-        ' Renames only the row last matched from a diagram selection. The list is not rebuilt
-        ' here.
-        If Not LastSelectedLVI Is Nothing Then LastSelectedLVI.Text = NewName
+        ' Renames the device's row. The list is not rebuilt here.
+        For Each LVI As ListViewItem In ListView1.Items
+            If LVI.Tag.Obj.Device Is Device Then LVI.Text = NewName
+        Next
     End Sub
 
     Private Sub DeviceOutputNumberChanged(Device As AudioDevice, OutputNumber As Integer)
@@ -364,6 +365,9 @@ Public Class AudioSetupWindow
         ' with it.
         DeviceConnector1.ImportFromProject()
         ModificationsNotApplied.Clear()
+        ' The rows and the edit panel showed the discarded objects.
+        RefreshListView()
+        RefreshEditionPanel(Nothing)
         ToolStripLabel2.Text = IIf(ModificationsNotApplied.Count > 0, ModificationsNotApplied.Count & " modifications to apply", "All modifications applied")
     End Sub
 

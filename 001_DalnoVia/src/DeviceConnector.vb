@@ -465,6 +465,8 @@ Public Class DeviceConnector
     ''' </summary>
     Public Sub Draw(Optional e As MouseEventArgs = Nothing, Optional HoveredObject As DisplayedObject = Nothing)
         If Me.CurrentlyDrawing Then Exit Sub
+        ' An empty control, as when its form is minimized, can hold no bitmap.
+        If Me.Width = 0 Or Me.Height = 0 Then Exit Sub
         Me.CurrentlyDrawing = True
         RepaintMeNextTime = False
 
@@ -852,8 +854,9 @@ Public Class DeviceConnector
         Draw()
     End Sub
     Private Sub DeviceConnector_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.Delete Then
-            DeleteObject(SelectedObject)
+        ' The selected box is the last one clicked; the dragged one is let go on mouse up.
+        If e.KeyCode = Keys.Delete AndAlso LastSelectedObject IsNot Nothing Then
+            DeleteObject(LastSelectedObject)
         End If
     End Sub
     Public Sub DeleteObject(DisplayedObject As DisplayedObject)
@@ -877,6 +880,7 @@ Public Class DeviceConnector
         ' DisplayedObjects, so the device drops out of the next export.
         DisplayedObjects.Remove(DisplayedObject)
         If SelectedObject Is DisplayedObject Then SelectedObject = Nothing
+        If LastSelectedObject Is DisplayedObject Then LastSelectedObject = Nothing
 
         Draw()
     End Sub

@@ -420,7 +420,9 @@ Public Class EventListView
         If Evt.Length > 0 Then CreateRollDisplayer(item, "length", Evt.Length, Evt.PreRoll, timebase)
         If My.Settings.ShowEventActions Then
             For Each act In Evt.Actions
-                Dim actitem As ListViewItem = Me.FindTheListViewItemFor(act), actstartafter As ULong = 0
+                Dim actitem As ListViewItem = Me.FindTheListViewItemFor(act), actstartafter As ULong = act.AfterHowLongDoIStart(True, True)
+                ' An action without a row of its own shows nothing.
+                If actitem Is Nothing Then Continue For
                 If actstartafter > 0 Then actitem.BackColor = My.Settings.PlayWaitColor
                 If actstartafter = 0 Then actitem.BackColor = My.Settings.PlayColor
                 If act.PreRoll > 0 Then CreateRollDisplayer(actitem, "preroll", act.PreRoll, actstartafter - act.PreRoll, timebase)
@@ -429,10 +431,10 @@ Public Class EventListView
             Next
         End If
 
-        Dim endtime As ULong = Evt.Length
-        ' The post-roll bar starts PostRoll before the end of Length. For example, Length 10000
-        ' and PostRoll 2000 start it at 8000. Both are ULong, so this needs PostRoll <= Length.
-        If Evt.PostRoll > 0 Then CreateRollDisplayer(item, "postroll", Evt.PostRoll, endtime - Evt.PostRoll, timebase)
+        Dim endtime As ULong = Evt.PreRoll + Evt.Length
+        ' The post-roll bar starts where the length ends, as the engine plays it. For example,
+        ' PreRoll 1000 and Length 10000 start it at 11000.
+        If Evt.PostRoll > 0 Then CreateRollDisplayer(item, "postroll", Evt.PostRoll, endtime, timebase)
     End Sub
 
     Private Delegate Sub EventPreloaded_ToMainThread(Evt As Evt)
@@ -447,7 +449,7 @@ Public Class EventListView
         If My.Settings.ShowEventActions Then
             For Each act In Evt.Actions
                 Dim actitem As ListViewItem = Me.FindTheListViewItemFor(act)
-                actitem.BackColor = My.Settings.PreloadColor
+                If actitem IsNot Nothing Then actitem.BackColor = My.Settings.PreloadColor
             Next
         End If
     End Sub

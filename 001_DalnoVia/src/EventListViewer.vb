@@ -938,9 +938,11 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                                 DirectCast(c, ComboBox).SelectedIndex = 0
                             ElseIf SelectedObjects(0).Obj.LoopEvent = 0 Then
                                 DirectCast(c, ComboBox).SelectedIndex = 1
+                            ElseIf SelectedObjects(0).Obj.LoopEvent > 20 Then
+                                ' The items stop at index 20; a larger count shows no item.
+                                c.Text = ""
                             Else
-                                ' Values above 0 are used directly as the item index. The items
-                                ' stop at index 20.
+                                ' Values above 0 are used directly as the item index.
                                 DirectCast(c, ComboBox).SelectedIndex = SelectedObjects(0).Obj.LoopEvent
                             End If
                         Else : c.Enabled = False
@@ -1108,6 +1110,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
     End Sub
     Public Overloads Sub SelectObj(Obj As Object)
         Dim LinesToSelect As New List(Of LocatedObject)
+        Dim ScrollBefore = VScrollBar.Value
         For i As Integer = SelectedObjects.Count - 1 To 0 Step -1
             Dim ObjToRemove As LocatedObject = SelectedObjects(i)
             SelectedObjects.Remove(ObjToRemove)
@@ -1124,7 +1127,8 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
             End If
         Next
 
-        RefreshLines(LinesToSelect)
+        ' A scroll has already redrawn every row through DrawList, and these rows' offsets are old.
+        If VScrollBar.Value = ScrollBefore Then RefreshLines(LinesToSelect)
         RaiseEvent SelectedObjectsChanged(GetSelectedObjects)
 
     End Sub

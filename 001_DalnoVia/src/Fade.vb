@@ -17,7 +17,8 @@ Public Class Fade
             isfade = value
 
             ' With two points or fewer the list is rebuilt, even over edited end points. The new
-            ' points lack the RecalcCoefs handler and Fade reference that NewBand adds.
+            ' points lack the RecalcCoefs handler and Fade reference that NewBand adds, so the
+            ' coefficients are recalculated here.
             If BandList.Count <= 2 Then
                 BandList.Clear()
 
@@ -32,6 +33,7 @@ Public Class Fade
                 'Put limits to the position
                 BandList(0).PosLocked = True
                 BandList(1).PosLocked = True
+                RecalcCoefs()
             Else
                 ' With more points only the end heights change and inner points stay. For points
                 ' made by NewBand, each Y set triggers RecalcCoefs.
@@ -49,7 +51,6 @@ Public Class Fade
 
     Public Sub New()
         IsActuallyAFade = True
-        ' Needed because the points built by the setter are not wired to RecalcCoefs.
         RecalcCoefs()
     End Sub
 

@@ -142,8 +142,9 @@ Public Class Fader
             Dim gaintobedisplayed = Math.Floor(10 * PxTodB(posfadery)) / 10
             Dim txt As String = gaintobedisplayed
             If (Not txt.StartsWith("-")) Then txt = "+" + txt
-            ' Whole values gain a decimal, so 6 is shown as "+6,0".
-            If (Not txt.Contains(",") And txt <> "-∞") Then txt += ",0"
+            ' Whole values gain a decimal in the culture's form, so 6 is shown as "+6,0" or "+6.0".
+            Dim sep = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            If (Not txt.Contains(sep) And txt <> "-∞") Then txt += sep & "0"
             Dim stringSize As SizeF = gfx.MeasureString(txt, fnt)
             gfx.DrawString(txt, fnt, New SolidBrush(Color.White), New Point(xoffsetfader + 14 - stringSize.Width, 0))
         End If

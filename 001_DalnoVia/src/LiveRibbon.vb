@@ -3,10 +3,14 @@ Imports DalnoVia.InterfaceSystem
 Public Class LiveRibbon
 
     Implements IInterfaceSystemComponent
-    ''' <summary>The event the play button plays (Event > Define as next event); without one, the first event of the first list.</summary>
+    ''' <summary>The event the play button plays (Event > Define as next event); without one, the first event of the first list. Each press moves it to the event after the one played.</summary>
     Public NextEvent As Engine.Evt
     Private Sub NextEventButton_Click(sender As Object, e As EventArgs) Handles NextEventButton.Click
-        Engine.Engine.Play(If(NextEvent, MainProject.OpenedProject.EventLists(0).Events(0)), False, Nothing)
+        Dim ev = If(NextEvent, MainProject.OpenedProject.EventLists(0).Events.FirstOrDefault)
+        If ev Is Nothing Then Exit Sub
+        Engine.Engine.Play(ev, False, Nothing)
+        Dim following = ev.List.Events.IndexOf(ev) + 1
+        NextEvent = If(following < ev.List.Events.Count, ev.List.Events(following), Nothing)
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click

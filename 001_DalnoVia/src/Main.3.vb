@@ -187,8 +187,8 @@ Partial Public Class Main
     'Called every time the size is changed
     Private Sub Main_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If My.Settings.FixRibbonHeight Then
-            ' A zero height, as when minimized, would make the distance negative.
-            If SplitContainer1.Height = 0 Then Exit Sub
+            ' A height under 155, as when minimized, would put the splitter above the first pane.
+            If SplitContainer1.Height - (20 + 135) < SplitContainer1.Panel1MinSize Then Exit Sub
             ' The lower pane keeps 155 pixels. For example, a height of 600 puts the splitter at
             ' 445.
             SplitContainer1.SplitterDistance = SplitContainer1.Height - (20 + 135)

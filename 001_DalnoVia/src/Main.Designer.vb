@@ -378,7 +378,6 @@ Partial Class Main
         '
         Me.ReopenLastProjectToolStripMenuItem.Checked = My.MySettings.Default.ReOpenLastProject
         Me.ReopenLastProjectToolStripMenuItem.CheckOnClick = True
-        Me.ReopenLastProjectToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ReopenLastProjectToolStripMenuItem.Name = "ReopenLastProjectToolStripMenuItem"
         Me.ReopenLastProjectToolStripMenuItem.Size = New System.Drawing.Size(182, 22)
         Me.ReopenLastProjectToolStripMenuItem.Text = "Reopen last project"
@@ -1752,7 +1751,6 @@ Partial Class Main
         '
         Me.AutomaticallyResizeColumnsToolStripMenuItem.Checked = My.MySettings.Default.AutoResizeColumns
         Me.AutomaticallyResizeColumnsToolStripMenuItem.CheckOnClick = True
-        Me.AutomaticallyResizeColumnsToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.AutomaticallyResizeColumnsToolStripMenuItem.Name = "AutomaticallyResizeColumnsToolStripMenuItem"
         Me.AutomaticallyResizeColumnsToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.AutomaticallyResizeColumnsToolStripMenuItem.Text = "Automatically resize columns"
@@ -1761,7 +1759,6 @@ Partial Class Main
         '
         Me.ShowEventActionsToolStripMenuItem.Checked = My.MySettings.Default.ShowEventActions
         Me.ShowEventActionsToolStripMenuItem.CheckOnClick = True
-        Me.ShowEventActionsToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ShowEventActionsToolStripMenuItem.Name = "ShowEventActionsToolStripMenuItem"
         Me.ShowEventActionsToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.ShowEventActionsToolStripMenuItem.Text = "Show Event Actions"
@@ -1770,7 +1767,6 @@ Partial Class Main
         '
         Me.ShowEditorsWhenAddedToolStripMenuItem.Checked = My.MySettings.Default.ShowEditorsWhenAdded
         Me.ShowEditorsWhenAddedToolStripMenuItem.CheckOnClick = True
-        Me.ShowEditorsWhenAddedToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ShowEditorsWhenAddedToolStripMenuItem.Name = "ShowEditorsWhenAddedToolStripMenuItem"
         Me.ShowEditorsWhenAddedToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.ShowEditorsWhenAddedToolStripMenuItem.Text = "Show Editors when added"
@@ -1795,7 +1791,6 @@ Partial Class Main
         '
         Me.AutoScrollWhileInLiveModeToolStripMenuItem.Checked = My.MySettings.Default.LiveModeScroll
         Me.AutoScrollWhileInLiveModeToolStripMenuItem.CheckOnClick = True
-        Me.AutoScrollWhileInLiveModeToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.AutoScrollWhileInLiveModeToolStripMenuItem.Name = "AutoScrollWhileInLiveModeToolStripMenuItem"
         Me.AutoScrollWhileInLiveModeToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.AutoScrollWhileInLiveModeToolStripMenuItem.Text = "Auto Scroll while in Live Mode"
@@ -1804,7 +1799,6 @@ Partial Class Main
         '
         Me.ShowTheFullShowWhileInLiveModeToolStripMenuItem.Checked = My.MySettings.Default.LiveModeFollowListSwitchs
         Me.ShowTheFullShowWhileInLiveModeToolStripMenuItem.CheckOnClick = True
-        Me.ShowTheFullShowWhileInLiveModeToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ShowTheFullShowWhileInLiveModeToolStripMenuItem.Name = "ShowTheFullShowWhileInLiveModeToolStripMenuItem"
         Me.ShowTheFullShowWhileInLiveModeToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.ShowTheFullShowWhileInLiveModeToolStripMenuItem.Text = "Show the Full Show while in Live Mode"
@@ -1815,7 +1809,6 @@ Partial Class Main
         '
         Me.ZebraListToolStripMenuItem.Checked = My.MySettings.Default.ZebraList
         Me.ZebraListToolStripMenuItem.CheckOnClick = True
-        Me.ZebraListToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ZebraListToolStripMenuItem.Name = "ZebraListToolStripMenuItem"
         Me.ZebraListToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.ZebraListToolStripMenuItem.Text = "Zebra List"
@@ -1852,7 +1845,6 @@ Partial Class Main
         '
         Me.FixRibbonHeightToolStripMenuItem.Checked = My.MySettings.Default.FixRibbonHeight
         Me.FixRibbonHeightToolStripMenuItem.CheckOnClick = True
-        Me.FixRibbonHeightToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.FixRibbonHeightToolStripMenuItem.Name = "FixRibbonHeightToolStripMenuItem"
         Me.FixRibbonHeightToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.FixRibbonHeightToolStripMenuItem.Text = "Fix Ribbon Height"
@@ -1867,7 +1859,6 @@ Partial Class Main
         '
         Me.ShowThousandthsOfSecondToolStripMenuItem.Checked = My.MySettings.Default.ShowThousandthsSecond
         Me.ShowThousandthsOfSecondToolStripMenuItem.CheckOnClick = True
-        Me.ShowThousandthsOfSecondToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.ShowThousandthsOfSecondToolStripMenuItem.Name = "ShowThousandthsOfSecondToolStripMenuItem"
         Me.ShowThousandthsOfSecondToolStripMenuItem.Size = New System.Drawing.Size(279, 22)
         Me.ShowThousandthsOfSecondToolStripMenuItem.Text = "Show thousandths of second"

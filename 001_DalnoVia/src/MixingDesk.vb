@@ -27,11 +27,11 @@ Partial Public Class MixingDesk
         End If
         ChannelStrip.anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Bottom
         Me.Controls.Add(ChannelStrip)
-        ' Strips sit in slots of width plus gap. For example, with a 50 pixel minimum width, the
-        ' third strip goes at 2 * 60 = 120.
-        ChannelStrip.Location = New Point(ChannelList.Count * (ChannelStrip.MinimumSize.Width + SpaceBetweenEachChannelStrip), 0)
+        ' Strips sit in slots of width plus gap, less the scroll offset. For example, with a 50
+        ' pixel minimum width and no scroll, the third strip goes at 2 * 60 = 120.
+        ChannelStrip.Location = New Point(ChannelList.Count * (ChannelStrip.MinimumSize.Width + SpaceBetweenEachChannelStrip) - lastoffsetpos, 0)
         ChannelList.Add(ChannelStrip)
-        ChannelStrip.Size = New Size(ChannelStrip.MinimumSize.Width, Me.Height)
+        ChannelStrip.Size = New Size(ChannelStrip.MinimumSize.Width, Me.Height - If(ScrollBar Is Nothing, 0, ScrollBar.Height))
         Me.ResumeLayout(True)
     End Sub
     Public Sub Remove(ChannelStrip As ChannelStrip)
@@ -59,9 +59,9 @@ Partial Public Class MixingDesk
         If Not ChannelList Is Nothing Then
             If ChannelList.Count = 0 Then Exit Sub
         End If
-        ' Scrolling starts when the strip widths alone, with no gaps, exceed the desk width. For
-        ' example, 4 strips of 50 need 200 pixels.
-        If Me.Width < ChannelList.Count * ChannelList(0).MinimumSize.Width Then
+        ' Scrolling starts when the strip slots, gaps included, exceed the desk width. For
+        ' example, 4 strips of 50 need 240 pixels.
+        If Me.Width < ChannelList.Count * (ChannelList(0).MinimumSize.Width + SpaceBetweenEachChannelStrip) Then
             If ScrollBar Is Nothing Then
                 ScrollBar = New HScrollBar With {
                     .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
@@ -75,7 +75,7 @@ Partial Public Class MixingDesk
                 Me.Controls.Add(ScrollBar)
                 AddHandler ScrollBar.Scroll, AddressOf ScrollBar_Scroll
             End If
-            ScrollBar.Maximum = ChannelList.Count * ChannelList(0).MinimumSize.Width
+            ScrollBar.Maximum = ChannelList.Count * (ChannelList(0).MinimumSize.Width + SpaceBetweenEachChannelStrip)
             ScrollBar.LargeChange = Me.Width
             ' lastoffsetpos is how far the strips are already shifted left. If the range shrinks
             ' below it, the value is clamped and the shift is applied again.
@@ -89,7 +89,7 @@ Partial Public Class MixingDesk
                 ScrollBar.Dispose()
                 ScrollBar = Nothing
                 For A = 0 To ChannelList.Count - 1
-                    ChannelList(A).Location = New Point(A * (ChannelList(0).MinimumSize.Width), 0)
+                    ChannelList(A).Location = New Point(A * (ChannelList(0).MinimumSize.Width + SpaceBetweenEachChannelStrip), 0)
                     ChannelList(A).Size = New Size(50, Me.Height)
                 Next
                 ' The strips are back at x=0, so no shift remains.

@@ -50,7 +50,7 @@ Public Class PlaybackInfo
     'Playback Ended?
     Public ReadOnly Property PlayEnded As Boolean
         Get
-            Return PlayEndAt > Engine.Engine.WhatTimeIsIt
+            Return PlayEndAt <= Engine.Engine.WhatTimeIsIt
         End Get
     End Property
 

@@ -70,7 +70,8 @@ Public Class VuMeter
 
     Private Sub RefreshVumeter()
         If Me.Width = 0 Or Me.Height = 0 Then Exit Sub
-        If pic Is Nothing Then pic = New Bitmap(Me.Width, Me.Height)
+        ' A resize gets a bitmap of the new size, and a drawing surface on it.
+        If pic Is Nothing OrElse pic.Size <> Me.Size Then pic = New Bitmap(Me.Width, Me.Height) : gfx = Nothing
         If gfx Is Nothing Then gfx = Graphics.FromImage(pic)
         ' e.g. width 100 with 2 channels gives 50-pixel bars.
         Dim elemwidth As Double = Me.Width / Values.Count

@@ -26,6 +26,7 @@ Public Class actiontools
     End Property
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        If action Is Nothing = True Then Exit Sub
         Me.action.StartPoint = ComboBox1.SelectedIndex
     End Sub
 
@@ -63,12 +64,14 @@ Public Class actiontools
     End Sub
 
     Private Sub ColorChooser1_ColorChanged(color As Drawing.Color) Handles Colorchooser1.ColorChanged
+        If action Is Nothing = True Then Exit Sub
         action.Color = color
         ' The colour is always stored, so ticking CheckBox1 later shows it.
         If action.HasDifferentColor = True Then actionline.ForeColor = action.Color
     End Sub
 
     Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
+        If action Is Nothing = True Then Exit Sub
         action.Comment = TextBox2.Text
         GetCorrectColumn(actionline, actionhost, "Comments").Text = TextBox2.Text
     End Sub

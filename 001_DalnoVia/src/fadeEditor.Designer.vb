@@ -216,7 +216,6 @@ Partial Class fadeeditor
         '
         Me.DashedLinesToolStripMenuItem.Checked = My.MySettings.Default.FadeEditorShowDashedLines
         Me.DashedLinesToolStripMenuItem.CheckOnClick = true
-        Me.DashedLinesToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.DashedLinesToolStripMenuItem.Name = "DashedLinesToolStripMenuItem"
         Me.DashedLinesToolStripMenuItem.Size = New System.Drawing.Size(143, 22)
         Me.DashedLinesToolStripMenuItem.Text = "Dashed Lines"
@@ -225,7 +224,6 @@ Partial Class fadeeditor
         '
         Me.GridToolStripMenuItem.Checked = My.MySettings.Default.FadeEditorShowGrid
         Me.GridToolStripMenuItem.CheckOnClick = true
-        Me.GridToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
         Me.GridToolStripMenuItem.Name = "GridToolStripMenuItem"
         Me.GridToolStripMenuItem.Size = New System.Drawing.Size(143, 22)
         Me.GridToolStripMenuItem.Text = "Grid"

@@ -16,10 +16,11 @@ Public Class mediamanager
         MediaOnlineStatusToolStripMenuItem.DropDownItems.Clear()
 
         ' Calling without a filter also empties the filter box. This raises TextChanged only if
-        ' the box held text; that re-enters here once with "", and the second pass changes
-        ' nothing.
-        If filter = "" Then
+        ' the box held text; that re-enters here once with "" and fills the list, so this pass
+        ' ends.
+        If filter = "" AndAlso ToolStripTextBox2.Text <> "" Then
             ToolStripTextBox2.Text = ""
+            Exit Sub
         End If
 
 

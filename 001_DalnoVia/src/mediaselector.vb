@@ -130,8 +130,8 @@ Public Class mediaselector
 
     Private Sub importmedia1_NewMediaImported(media As Media) Handles Importmedia1.NewMediaImported
         ComboBox1.Items.Add(media)
+        ' Setting the index raises MediaChanged through ComboBox1_SelectedIndexChanged.
         ComboBox1.SelectedIndex = ComboBox1.Items.Count - 1
-        RaiseEvent MediaChanged(media)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

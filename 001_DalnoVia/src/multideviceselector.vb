@@ -46,14 +46,15 @@ Public Class multideviceselector
             Next
         End Set
     End Property
+    ' Both buttons sit in column 1, whose width RefreshMargins sets, so the new-device flag is kept
+    ' here; ColumnStyles(2) only serves as the on/off flag for the manage button.
+    Private newdevicebutton As Boolean = True
     Public Property HasNewDeviceButton As Boolean
         Get
-            ' Both buttons sit in column 1; ColumnStyles(2) only serves as the on/off flag for the
-            ' manage button.
-            Return Me.TableLayoutPanel1.ColumnStyles(1).Width > 0
+            Return newdevicebutton
         End Get
         Set(value As Boolean)
-            Me.TableLayoutPanel1.ColumnStyles(1).Width = IIf(value, 1, 0)
+            newdevicebutton = value
             Me.RefreshMargins()
         End Set
     End Property
@@ -98,8 +99,8 @@ Public Class multideviceselector
         RaiseEvent DeviceChanged(Me.SelectedDevice)
     End Sub
     Private Sub Newdevice1_NewDeviceCreated(ByVal device As Device) Handles Newdevice1.NewDeviceCreated
-        ' Expects the new device's item to be last in ListView1; with an empty list the index is
-        ' -1 and throws.
+        ' The new device's item goes last in ListView1.
+        Me.ListView1.Items.Add(New ListViewItem(device.Name) With {.Tag = device})
         Me.ListView1.Items(Me.ListView1.Items.Count - 1).Selected = True
         ' MultiSelect is False, so SelectedItems(0) is the item just selected. Checking it already
         ' raises DeviceChanged once.

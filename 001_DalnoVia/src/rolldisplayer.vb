@@ -17,7 +17,8 @@ Public Class rolldisplayer
     Public Property Length As ULong
         Set(ByVal value As ULong)
             l = value
-            buildimage()
+            ' Before its start the bar is hidden, and CheckForVisibility draws it when it shows.
+            If pos >= startafter Then buildimage()
         End Set
         Get
             Return l
@@ -89,9 +90,9 @@ Public Class rolldisplayer
 
     Private Sub CheckForVisibility(Optional ByVal ReBuildImage As Boolean = False)
         If ShouldBeVisible Then
-            ' Show and hide go through Invoke so Position can be set from another thread.
+            ' Show, hide and the drawing go through Invoke so Position can be set from another thread.
             If Me.Visible = False Then Invoke(New ShowIt(AddressOf ShowControl))
-            buildimage()
+            Invoke(New MethodInvoker(AddressOf buildimage))
         Else
             If Me.Visible = True Then Invoke(New HideIt(AddressOf HideControl))
         End If
@@ -116,6 +117,7 @@ Public Class rolldisplayer
     Public Sub buildimage()
         If pos - startafter >= l Then
             Invoke(New DestroyIt(AddressOf DestroyControl))
+            Exit Sub
         End If
         Dim pic As Bitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
         Dim gfx = Graphics.FromImage(pic)

@@ -1,15 +1,15 @@
 ' Stand-in for NAudio's MediaFoundationResampler (Windows Media Foundation, mfplat.dll, is not
 ' here): maps the channels to the target format and hands the sample-rate change to NAudio's
-' WdlResamplingSampleProvider. It is an ISampleProvider, so a mixer keeps this very object.
+' WdlResamplingSampleProvider. Like the real one it is an IWaveProvider of IEEE float.
 Imports NAudio.Wave.SampleProviders
 
 Namespace Global.NAudio.Wave
 
     Public Class MediaFoundationResampler
-        Implements ISampleProvider
+        Implements IWaveProvider
 
         Private ReadOnly Source As ISampleProvider
-        Private ReadOnly Resampled As ISampleProvider
+        Private ReadOnly Resampled As IWaveProvider
         Private ReadOnly Format As WaveFormat
         Private Buffer As Single() = {}
 
@@ -17,16 +17,16 @@ Namespace Global.NAudio.Wave
             Me.Source = If(TryCast(source, ISampleProvider), source.ToSampleProvider())
             Me.Format = WaveFormat.CreateIeeeFloatWaveFormat(format.SampleRate, format.Channels)
             Dim mapped As ISampleProvider = New ChannelMap(Me)
-            Resampled = If(Me.Source.WaveFormat.SampleRate = format.SampleRate, mapped, New WdlResamplingSampleProvider(mapped, format.SampleRate))
+            Resampled = New SampleToWaveProvider(If(Me.Source.WaveFormat.SampleRate = format.SampleRate, mapped, New WdlResamplingSampleProvider(mapped, format.SampleRate)))
         End Sub
 
-        Public ReadOnly Property WaveFormat As WaveFormat Implements ISampleProvider.WaveFormat
+        Public ReadOnly Property WaveFormat As WaveFormat Implements IWaveProvider.WaveFormat
             Get
                 Return Format
             End Get
         End Property
 
-        Public Function Read(buffer() As Single, offset As Integer, count As Integer) As Integer Implements ISampleProvider.Read
+        Public Function Read(buffer() As Byte, offset As Integer, count As Integer) As Integer Implements IWaveProvider.Read
             Return Resampled.Read(buffer, offset, count)
         End Function
 

@@ -174,7 +174,7 @@ Module Editor
             For Each element In oldenum
                 ' Drops every element that is the same instance, whereas List.Remove drops only
                 ' the first equal one.
-                If element IsNot obj Then newenum.Append(element)
+                If element IsNot obj Then newenum.Add(element)
             Next
             oldenum = newenum
         End If
@@ -187,8 +187,8 @@ Module Editor
             Dim newenum As Object = Activator.CreateInstance(oldenum.GetType)
             Dim i As Integer = 0
             For Each element In oldenum
-                If i = index Then newenum.Append(obj)
-                newenum.Append(element)
+                If i = index Then newenum.Add(obj)
+                newenum.Add(element)
                 i += 1
             Next
             oldenum = newenum
@@ -206,8 +206,8 @@ Module Editor
             Dim newenum As Object = Activator.CreateInstance(oldenum.GetType)
             Dim i As Integer = 0
             For Each element In oldenum
-                If i = newindex Then newenum.Append(obj)
-                If element IsNot obj Then newenum.Append(element)
+                If i = newindex Then newenum.Add(obj)
+                If element IsNot obj Then newenum.Add(element)
                 i += 1
             Next
             oldenum = newenum

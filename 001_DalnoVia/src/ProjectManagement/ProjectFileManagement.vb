@@ -14,6 +14,8 @@ Module ProjectFileManagement
 
     Public Sub NewProjectFromTemplate(sender As Object, ByVal e As EventArgs)
         If CheckSaved() Then Return
+        ' The question is answered, so OpenProject does not ask it again.
+        If MainProject.OpenedProject IsNot Nothing Then MainProject.OpenedProject.Edited = False
         OpenProject(sender.Tag)
         ' Clearing the path makes the next SaveProject go through Save As, so the template file
         ' itself is not overwritten.
@@ -55,9 +57,14 @@ Module ProjectFileManagement
         If filepath <> "" Then MainProject.OpenedProject.FilePath = filepath
         If MainProject.OpenedProject.FilePath = "" Then Throw New Exception("No file definded")
         ' Edited is cleared before writing, so if it is a writable property the file records it as
-        ' False.
+        ' False. A write that fails leaves the project edited.
         MainProject.OpenedProject.Edited = False
-        SaveObject(MainProject.OpenedProject, MainProject.OpenedProject.FilePath)
+        Try
+            SaveObject(MainProject.OpenedProject, MainProject.OpenedProject.FilePath)
+        Catch
+            MainProject.OpenedProject.Edited = True
+            Throw
+        End Try
         AProjectIsNowRecent(MainProject.OpenedProject.FilePath)
     End Sub
 
@@ -137,7 +144,8 @@ Module ProjectFileManagement
                     Dim FinalStr As String = "#RL"
                     For Each objInList In prop.GetValue(Obj)
                         FinalStr += "#"     'Le délimitateur entre les deux valeurs
-                        FinalStr += objInList.ToString
+                        ' A "#" inside an item is stored as &hash& so it does not split the item.
+                        FinalStr += objInList.ToString.Replace("#", "&hash&")
                     Next
                     file.SaveProperty("O-" & ThisObjPosition & "-" & prop.Name, FinalStr)
                 End If
@@ -163,7 +171,10 @@ Module ProjectFileManagement
 
     Public Sub OpenProject(filename As String)
         If CheckSaved() Then Exit Sub
-        MainProject.OpenedProject = LoadObject(filename)
+        Dim Loaded = LoadObject(filename)
+        ' A file that holds no object, not a project, leaves the open project as it is.
+        If Loaded Is Nothing Then MsgBox(filename & " is not a project.", MsgBoxStyle.Exclamation) : Exit Sub
+        MainProject.OpenedProject = Loaded
         MainProject.OpenedProject.AudioSetup.Build()
         ' ProjectChanged fires before FilePath is corrected, so handlers still see the stored
         ' path.
@@ -223,7 +234,7 @@ Module ProjectFileManagement
                         Dim TableauStrLu() As String = adfsl.Value.Split(CType("#", Char))
                         Dim List As Object = Activator.CreateInstance(arrayofobj(ObjectPosition).GetType().GetProperty(name).PropertyType)
                         For i = 2 To TableauStrLu.Count - 1
-                            List.Add(TableauStrLu(i))
+                            List.Add(TableauStrLu(i).Replace("&hash&", "#"))
                         Next
                         arrayofobj(ObjectPosition).GetType().GetProperty(name).SetValue(arrayofobj(ObjectPosition), List)
 
@@ -242,7 +253,8 @@ Module ProjectFileManagement
                 Debug.WriteLine("Failed to load Property " + adfsl.Name + " = " + adfsl.Value + " because " + ex.ToString)
             End Try
         Next
-        Return arrayofobj(0)
+        ' A file without objects gives Nothing.
+        Return arrayofobj.FirstOrDefault
     End Function
 
     Public Sub OpenProject()

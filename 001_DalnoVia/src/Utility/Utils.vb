@@ -197,9 +197,9 @@ Module Utils
             result += act.Parent.PreRoll
         End If
 
-        ' Apart from PreviousActionFinished, the first action in the event has nothing before it,
-        ' so it starts at zero plus the requested prerolls.
-        If act.StartPoint = Actions.Action.StartPoints.BeginningOfEvent Or (act.StartPoint <> Actions.Action.StartPoints.AfterPreviousAction AndAlso act.Parent.Actions.IndexOf(act) = 0) Then
+        ' The first action in the event has nothing before it, whatever its StartPoint, so it
+        ' starts at zero plus the requested prerolls.
+        If act.StartPoint = Actions.Action.StartPoints.BeginningOfEvent Or act.Parent.Actions.IndexOf(act) = 0 Then
             Return result
         End If
 
@@ -265,8 +265,9 @@ Module Utils
         For Each Link As EventLink In Links
             If Link.LinkType = EventLink.LinkTypes.Parent Then
                 ' Parents are re-pointed by index. This relies on CopyAll having built
-                ' result.Events in the same order as EventList.Events.
-                result.Events(EventList.Events.IndexOf(Link.OriginalEventBase)).Parent = result.Events(EventList.Events.IndexOf(Link.OriginalIsLinkedTo))
+                ' result.Events in the same order as EventList.Events. A parent in another list
+                ' stays the same event.
+                result.Events(EventList.Events.IndexOf(Link.OriginalEventBase)).Parent = If(EventList.Events.Contains(Link.OriginalIsLinkedTo), result.Events(EventList.Events.IndexOf(Link.OriginalIsLinkedTo)), Link.OriginalIsLinkedTo)
             ElseIf Link.LinkType = EventLink.LinkTypes.PostEvents Then
                 Dim pe = CType(Link.OriginalIsLinkedTo, List(Of Evt))
                 Dim aux As New List(Of Evt)
@@ -320,7 +321,7 @@ Module Utils
         Return result
     End Function
 
-    Public Function Clone(Cue As Cue) As Cue
+    Public Function Clone(Cue As Cue, Optional ListLinks As List(Of EventLink) = Nothing) As Cue
         Dim result As New Cue
         CopyAll(Cue, result, Nothing)
         Return result

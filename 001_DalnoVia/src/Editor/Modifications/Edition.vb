@@ -34,7 +34,7 @@ Public Class Edition
     Public Overrides ReadOnly Property Description As String
         Get
             ' Name is read late-bound, so OnObject needs a Name member.
-            Description = "Change " + OnObject.Name + "'s " + PropertyName + " to " + PropertyNewValue.ToString
+            Description = "Change " + OnObject.Name + "'s " + PropertyName + " to " + Convert.ToString(PropertyNewValue)
             ' Long text is cut to 50 characters plus "...", so a 75-character description becomes
             ' 53 characters.
             If Description.Length > 60 Then Description = Mid(Description, 1, 50) & "..."

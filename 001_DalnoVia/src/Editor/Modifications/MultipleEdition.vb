@@ -44,7 +44,7 @@ Public Class MultipleEdition
 
     Public Overrides ReadOnly Property Description As String
         Get
-            Dim h As String = "Change " & PropertyName & " of " & Me.OnObject.Count & "elements to " & PropertyNewValue.ToString()
+            Dim h As String = "Change " & PropertyName & " of " & Me.OnObject.Count & "elements to " & Convert.ToString(PropertyNewValue)
             ' Limit the length of the description
             If h.Length > 60 Then h = Mid(h, 1, 50) & "..."
             Return h

@@ -29,7 +29,7 @@ Public Class DelayAction
     ''' Moves PlayAt so that GetPos called now returns NewPos.
     ''' </summary>
     Public Overrides Sub SetPos(Instance As EventPlayingInstance, NewPos As ULong)
-        Instance.PlaybackInfo.PlayAt = NewPos - Me.AfterHowLongDoIStart(True, True) + Engine.WhatTimeIsIt
+        Instance.PlaybackInfo.PlayAt = Engine.WhatTimeIsIt + NewPos - Me.AfterHowLongDoIStart(True, True)
     End Sub
 
     Public Overrides Function GetPos(Instance As EventPlayingInstance, Optional timebase As ULong = 0) As Long
@@ -38,7 +38,7 @@ Public Class DelayAction
             timebase = Engine.WhatTimeIsIt
         End If
 
-        Return Me.AfterHowLongDoIStart(True, True) - CLng(timebase - Instance.PlaybackInfo.PlayAt)
+        Return Me.AfterHowLongDoIStart(True, True) - (CLng(timebase) - CLng(Instance.PlaybackInfo.PlayAt))
     End Function
 
     Public Overrides Function EditorType() As Type

@@ -45,7 +45,7 @@ Public Class PlayAudio
     ''' </summary>
     Public Overrides Function GetPos(Instance As EventPlayingInstance, Optional timebase As ULong = 0) As Long
         If timebase = 0 Then timebase = Engine.WhatTimeIsIt
-        Return Me.AfterHowLongDoIStart(True, True) - CLng(timebase - Instance.PlaybackInfo.PlayAt)
+        Return Me.AfterHowLongDoIStart(True, True) - (CLng(timebase) - CLng(Instance.PlaybackInfo.PlayAt))
     End Function
 
     Public Overrides Function EditorType() As Type
