@@ -73,6 +73,124 @@ Public Class AudioTests
     End Sub
 
     <Fact>
+    Public Sub APlayedFileIsReportedAtItsEndAndPauseResumesIt()
+        Dim file = ConstantWav(NewFolder(), 0.5, 0.5, 0.1)
+        Dim player As New AudioPlayer
+        Dim stopped As New List(Of AudioPlayer.MediaPlayingInstance)
+        AddHandler player.PlaybackStopped, Sub(p, i) stopped.Add(i)
+        Dim played = player.Load(New Media(file))
+        player.Play(played)
+        player.Pause()
+        Assert.False(player.IsPlaying)
+        player.Play()
+        Assert.True(player.IsPlaying)
+        Assert.Equal(0.5F, Levels(player.Meters, 1000)(0), 3)
+        Levels(player.Meters, 48000)
+        Assert.Same(played, stopped.Single)
+
+        ' Stop at play keeps the instance it plays.
+        player.Mode = AudioPlayer.AudioPlayerModes.SingleWithStopAtPlay
+        Dim only = player.Load(New Media(file))
+        player.Play(only)
+        Levels(player.Meters, 48000)
+        Assert.Same(only, stopped.Last)
+    End Sub
+
+    <Fact>
+    Public Sub TheDeskKeepsItsGapsAndScrollsToTheLastStrip()
+        Dim desk As New MixingDesk With {.Width = 600, .Height = 300}
+        Dim host As New Form With {.Width = 700}
+        host.Controls.Add(desk)
+        host.Show()
+        For i = 1 To 4
+            desk.Add(New ChannelStrip)
+        Next
+        Dim slot = desk.ChannelList(0).MinimumSize.Width + 10
+        ' Wide enough for the strips without their gaps, not with them.
+        desk.Width = 4 * slot - 5
+        Dim bar = desk.Controls.OfType(Of HScrollBar).Single
+        desk.Width = 2 * slot
+        bar.Value = bar.Maximum - bar.LargeChange + 1
+        GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {New ScrollEventArgs(ScrollEventType.EndScroll, bar.Value)})
+        Assert.True(desk.ChannelList(3).Right <= desk.Width)
+        desk.Add(New ChannelStrip)
+        Assert.Equal(desk.ChannelList(3).Left + slot, desk.ChannelList(4).Left)
+        Assert.True(desk.ChannelList(4).Bottom <= bar.Top)
+        desk.Width = 6 * slot
+        Assert.Equal({0, slot, 2 * slot}, desk.ChannelList.Take(3).Select(Function(s) s.Left))
+        host.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheMeterDrawsAtItsNewSize()
+        Dim meter As New VuMeter With {.Width = 10, .Height = 200}
+        meter.Values = New List(Of Single) From {0.5, 0.5}
+        meter.RefreshLiveInterface(Nothing)
+        meter.Size = New Size(20, 100)
+        meter.Values = New List(Of Single) From {0.5, 0.5}
+        meter.RefreshLiveInterface(Nothing)
+        Assert.Equal(New Size(20, 100), meter.Image.Size)
+    End Sub
+
+    <Fact>
+    Public Sub TheMixerPanelFollowsItsMixerThroughGroupingAndInputChanges()
+        Dim player As New AudioPlayer With {.Name = "Player"}
+        Dim mixer As New AudioMixer With {.Name = "Mixer", .AmountOfInputs = 2, .OutputsContour = 0.25}
+        Dim layout = Setup(player, mixer)
+        Connect(layout(0), 0, layout(1), 0)
+        Connect(layout(0), 1, layout(1), 1)
+        Dim panel As New AudioMixerUI(mixer)
+        Dim host As New Form
+        host.Controls.Add(panel)
+        host.Show()
+        Application.DoEvents()
+        Dim rows = Function() panel.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.Tag).ToList
+        Assert.Equal(0.25D, panel.NumericUpDown4.Value)
+        Press(panel, "Multichannel")
+        panel.Button6.PerformClick()
+        Assert.Equal("Player", mixer.Inputs.Single.Name)
+        Assert.Equal(mixer.Inputs, rows())
+        Answer("")
+        panel.Button5.PerformClick()
+        Assert.Equal(mixer.Inputs, rows())
+        panel.NumericUpDown1.Value = 4
+        Assert.Equal(4, panel.ComboBox1.Items.Count)
+        ' An empty graph draws nothing, and draws again once it has a size.
+        panel.PictureBox1.Dock = DockStyle.None
+        panel.PictureBox1.Size = Size.Empty
+        panel.DrawOutputContourIllustration()
+        panel.PictureBox1.Size = New Size(200, 100)
+        panel.DrawOutputContourIllustration()
+        Assert.Equal(New Size(200, 100), panel.PictureBox1.Image.Size)
+        host.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheSetupWindowNamesDeletesAndReloadsTheBoxesItShows()
+        MainProject.OpenedProject = New Project
+        Dim window As New AudioSetupWindow
+        window.Show()
+        Application.DoEvents()
+        window.ToolStripButton2.PerformClick()
+        AllControls(window).OfType(Of AudioPlayerUI).Single.TextBox1.Text = "Drums"
+        Assert.Equal("Drums", window.ListView1.Items.Cast(Of ListViewItem).Single.Text)
+        ' The Delete key removes the box just added.
+        Answer("")
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window.DeviceConnector1, {New KeyEventArgs(Keys.Delete)})
+        Assert.Empty(window.DeviceConnector1.DisplayedObjects)
+        ' Reloading shows the project's devices: none was applied.
+        window.ToolStripButton3.PerformClick()
+        window.ToolStripButton7.PerformClick()
+        Assert.Empty(window.ListView1.Items)
+        ' An empty diagram draws nothing, and draws again once it has a size.
+        window.DeviceConnector1.Dock = DockStyle.None
+        window.DeviceConnector1.Size = Size.Empty
+        window.DeviceConnector1.Size = New Size(300, 200)
+        Assert.Equal(New Size(300, 200), window.DeviceConnector1.Controls.OfType(Of PictureBox).Single.Image.Size)
+        window.Close()
+    End Sub
+
+    <Fact>
     Public Sub PanFollowsTheBandsOfTheMainChannels()
         Dim mixer = MixerWithStrips()
         mixer.Inputs(0).Pan = 0.25F

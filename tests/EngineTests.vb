@@ -74,6 +74,24 @@ Public Class EngineTests
         ev.Actions(1).Cues.Add(New Cue With {.Name = "action", .Position = 10})
         ev.MergeAllCuesInAllCues()
         Assert.Equal({1050UL, 1110UL}, ev.AllCues.Select(Function(c) c.Position))
+        ' A first action set to follow the previous one starts with the event.
+        ev.Actions(0).StartPoint = Action.StartPoints.AfterPreviousAction
+        Assert.Equal(200UL, Utils.MeasureEventLength(ev))
+    End Sub
+
+    <Fact>
+    Public Sub ASeekBeforeOrAfterAnActionsStartKeepsItsPositionWhileTheEventPlays()
+        Dim ev = NewEvent(0, 5000)
+        ev.PreRoll = 300
+        CountPlays(ev, 500)
+        Dim instance = DalnoVia.Engine.Engine.FindPlayingInstanceOfEvt(ev)
+        Dim delay = ev.Actions(0)
+        delay.SetPos(instance, 100)
+        Assert.InRange(delay.GetPos(instance), 50L, 100L)
+        delay.SetPos(instance, 2000)
+        Assert.InRange(delay.GetPos(instance), 1950L, 2000L)
+        Assert.False(instance.PlaybackInfo.PlayEnded)
+        instance.Evt.PlayEnd(instance)
     End Sub
 
     <Fact>
@@ -107,8 +125,11 @@ Public Class EngineTests
     <Fact>
     Public Sub ADuplicatedListOwnsItsEvents()
         Dim ev = NewEvent(0, 100)
+        Dim outside As New Evt("Outside", New EvtList("Other"))
+        ev.Parent = outside
         Dim copy = Utils.Clone(MainProject.OpenedProject.StartEventList)
         Assert.Same(copy, copy.Events(0).List)
         Assert.Equal(0, copy.Events(0).Index)
+        Assert.Same(outside, copy.Events(0).Parent)
     End Sub
 End Class

@@ -213,8 +213,11 @@ Public Class MainWindowTests
         Run(Window.DefineAsNextLineToolStripMenuItem)
         Window.editmodebtn.PerformClick()
         Window.LiveRibbon1.NextEventButton.PerformClick()
-        Window.editmodebtn.PerformClick()
         Assert.True(WaitFor(Function() DalnoVia.Engine.Engine.FindPlayingInstanceOfEvt(Ev(1)) IsNot Nothing))
+        ' The next press plays the event after it.
+        Window.LiveRibbon1.NextEventButton.PerformClick()
+        Window.editmodebtn.PerformClick()
+        Assert.True(WaitFor(Function() DalnoVia.Engine.Engine.FindPlayingInstanceOfEvt(Ev(2)) IsNot Nothing))
         Assert.Null(DalnoVia.Engine.Engine.FindPlayingInstanceOfEvt(Ev(0)))
         Run(Window.ResetTheLiveStatusToolStripMenuItem)
     End Sub
@@ -242,6 +245,21 @@ Public Class MainWindowTests
             Run(Window.FixRibbonHeightToolStripMenuItem)
             Assert.Equal(Window.FixRibbonHeightToolStripMenuItem.Checked, DalnoVia.My.MySettings.Default.FixRibbonHeight)
         Next
+        ' A fixed ribbon leaves a window too low for it as it is.
+        DalnoVia.My.MySettings.Default.FixRibbonHeight = True
+        Window.Height = 150
+        Application.DoEvents()
+        DalnoVia.My.MySettings.Default.FixRibbonHeight = False
+    End Sub
+
+    <Fact>
+    Public Sub AnEditToNothingIsNamedInTheEditMenu()
+        DalnoVia.Editor.Editor.Edit(Ev(0), "Comment", Nothing)
+        Open(Window.EditToolStripMenuItem)
+        Assert.Equal("Undo Change A's Comment to ", Window.UndoToolStripMenuItem.Text)
+        DalnoVia.Editor.Editor.EditMultiple(New List(Of Object) From {Ev(1), Ev(2)}, "Comment", Nothing)
+        Open(Window.EditToolStripMenuItem)
+        Assert.Equal("Undo Change Comment of 2elements to ", Window.UndoToolStripMenuItem.Text)
     End Sub
 
     <Fact>
@@ -491,6 +509,11 @@ Public Class MainWindowTests
         Press(cues, "Add")
         cues.Close()
         Assert.Single(Ev(2).Cues)
+        ' More loops than the list offers show no item.
+        Ev(0).LoopEvent = 25
+        ClickRow(Ev(0))
+        Assert.Equal(-1, CType(EditRow(EventListViewer.ColumnsTypes.LoopAmount), ComboBox).SelectedIndex)
+        Assert.Equal(25, Ev(0).LoopEvent)
     End Sub
 
     <Fact>
@@ -501,7 +524,28 @@ Public Class MainWindowTests
         Answer("c")
         Run(Window.ReachToolStripMenuItem)
         Assert.Same(Ev(2), Window.EventListViewer1.GetSelectedObjects.Single)
+        ' Reaching a row further down scrolls to it and draws the list as a full redraw does.
+        For i = 1 To 40
+            List.Events.Add(New Evt("More " & i, List))
+        Next
+        Window.EventListViewer1.DrawList()
+        SelectObjects(Ev(0))
+        Answer("20")
+        Run(Window.ReachToolStripMenuItem)
+        Dim picture = Window.EventListViewer1.Controls.OfType(Of PictureBox).Single
+        Dim reached = Pixels(picture.Image)
+        Window.EventListViewer1.DrawList()
+        Assert.Equal(Pixels(picture.Image), reached)
     End Sub
+
+    Private Shared Function Pixels(image As Image) As Integer()
+        Dim bitmap = CType(image, Bitmap)
+        Dim data = bitmap.LockBits(New Rectangle(Point.Empty, bitmap.Size), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+        Dim result(bitmap.Width * bitmap.Height - 1) As Integer
+        Runtime.InteropServices.Marshal.Copy(data.Scan0, result, 0, result.Length)
+        bitmap.UnlockBits(data)
+        Return result
+    End Function
 
     <Fact>
     Public Sub TheOrderEditorReordersOnOKOnly()

@@ -70,6 +70,11 @@ Public Class MediaManagerTests
         Assert.Same(Medias(1), Manager.ListView1.Items.Cast(Of ListViewItem).Single.Tag)
         Manager.ToolStripTextBox2.Text = ""
         Assert.Equal(3, Manager.ListView1.Items.Count)
+        ' A refresh without a filter, as after an import, empties the box and lists each once.
+        Manager.ToolStripTextBox2.Text = "AS"
+        Manager.RefreshList()
+        Assert.Equal(3, Manager.ListView1.Items.Count)
+        Assert.Equal("", Manager.ToolStripTextBox2.Text)
     End Sub
 
     <Fact>

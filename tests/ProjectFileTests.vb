@@ -7,6 +7,7 @@ Public Class ProjectFileTests
         Dim folder = NewFolder()
         Dim player As New AudioPlayer With {.Name = "Player"}
         Dim mixer As New AudioMixer With {.Name = "Mixer", .AmountOfInputs = 1}
+        mixer.OutputNames(0) = "Mix #1"
         Dim layout = Setup(player, mixer)
         Connect(layout(0), 0, layout(1), 0)
         Dim media As New Media(ConstantWav(folder, 0.5, 0.5))
@@ -25,9 +26,26 @@ Public Class ProjectFileTests
         Dim openedPlayer = CType(openedEvent.Actions(0), PlayAudio).Device
         Assert.Equal("Player", openedPlayer.Name)
         Dim openedMixer = CType(opened.AudioSetup.Devices(1).Device, AudioMixer)
+        Assert.Equal("Mix #1", openedMixer.OutputNames(0))
         openedMixer.Inputs(0).Volume = 1
         openedPlayer.Play(openedPlayer.Load(opened.MediaList(0)))
         Assert.Equal(0.5F, Levels(openedMixer.Mixer, 1000)(0), 3)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedSaveLeavesTheProjectEditedAndAFileWithoutAProjectOpensNothing()
+        Dim project As New Project With {.Edited = True}
+        MainProject.OpenedProject = project
+        Dim folder = NewFolder()
+        Assert.ThrowsAny(Of Exception)(Sub() DalnoVia.ProjectManagement.SaveProjectToFile(Path.Combine(folder, "missing", "show.alb")))
+        Assert.True(project.Edited)
+        project.Edited = False
+        Dim notes = Path.Combine(folder, "notes.txt")
+        File.WriteAllText(notes, "Title=Notes")
+        Answer("")
+        DalnoVia.ProjectManagement.OpenProject(notes)
+        ForgetDialogs()
+        Assert.Same(project, MainProject.OpenedProject)
     End Sub
 
     <Fact>

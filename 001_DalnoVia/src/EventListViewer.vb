@@ -940,7 +940,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                                 DirectCast(c, ComboBox).SelectedIndex = 1
                             ElseIf SelectedObjects(0).Obj.LoopEvent > 20 Then
                                 ' The items stop at index 20; a larger count shows no item.
-                                c.Text = ""
+                                DirectCast(c, ComboBox).SelectedIndex = -1
                             Else
                                 ' Values above 0 are used directly as the item index.
                                 DirectCast(c, ComboBox).SelectedIndex = SelectedObjects(0).Obj.LoopEvent
