@@ -313,9 +313,12 @@ Public Class MainWindowTests
         MainProject.OpenedProject.Name = "Show"
         Answer("Show")
         Run(Window.SaveAsTemplateToolStripMenuItem1)
-        MainProject.OpenedProject = New Project
+        MainProject.OpenedProject = New Project With {.Edited = True}
         Open(Window.ProjectToolStripMenuItem, Window.NewFromWorkspaceToolStripMenuItem)
+        ' The edits are dropped once: a second question would be cancelled.
+        OnDialogs(Sub(dialog) dialog.DialogResult = DialogResult.No, Sub(dialog) dialog.DialogResult = DialogResult.Cancel)
         Run(Items(Window.NewFromWorkspaceToolStripMenuItem).Single(Function(i) i.Text = "Show"))
+        ForgetDialogs()
         DalnoVia.My.MySettings.Default.AppFolder = appFolder
         Assert.Equal("Show", MainProject.OpenedProject.Name)
         Assert.Equal("A,B,C", Names(MainProject.OpenedProject.StartEventList))
