@@ -1,5 +1,13 @@
-''' <summary>The fade editor's level box, which follows typing as well as text changes.</summary>
+''' <summary>Fades and the fade editor, whose level box follows typing as well as text changes.</summary>
 Public Class FadeEditorTests
+    ''' <summary>Types a key into the editor's level box holding the text, as a user does.</summary>
+    Private Shared Sub TypeLevel(editor As fadeeditor, text As String)
+        editor.ToolStripTextBox2.Text = text
+        editor.ToolStripTextBox2.Focus()
+        Application.DoEvents()
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.ToolStripTextBox2.TextBox, {New KeyPressEventArgs("5"c)})
+    End Sub
+
     <Fact>
     Public Sub AKeyInTheFadeEditorsLevelBoxMovesTheSelectedPoint()
         Dim editor As New fadeeditor With {.Fade = New Fade}
@@ -7,10 +15,7 @@ Public Class FadeEditorTests
         host.Controls.Add(editor)
         host.Show()
         editor.SelectedPoint = editor.Fade.BandList(0)
-        editor.ToolStripTextBox2.Text = "0.25"
-        editor.ToolStripTextBox2.Focus()
-        Application.DoEvents()
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.ToolStripTextBox2.TextBox, {New KeyPressEventArgs("5"c)})
+        TypeLevel(editor, "0.25")
         host.Close()
         Assert.Equal(0.25, editor.SelectedPoint.Y)
     End Sub
@@ -51,10 +56,7 @@ Public Class FadeEditorTests
         template.PerformClick()
         Assert.Null(editor.SelectedPoint)
         editor.SelectedPoint = editor.Fade.BandList(0)
-        editor.ToolStripTextBox2.Text = "0.5"
-        editor.ToolStripTextBox2.Focus()
-        Application.DoEvents()
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.ToolStripTextBox2.TextBox, {New KeyPressEventArgs("5"c)})
+        TypeLevel(editor, "0.5")
         host.Close()
         settings.AppFolder = appFolder
         Assert.Equal("Custom Template", editor.ToolStripDropDownButton2.Text)
