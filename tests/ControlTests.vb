@@ -1,7 +1,7 @@
 Imports DalnoVia.Engine
 Imports DalnoVia.Engine.Actions
 
-''' <summary>Controls of the program's editors: the action tools, the device list, the roll bar and the event list view.</summary>
+''' <summary>Controls of the program's editors: the action tools, the time box, the device list, the roll bar and the event list view.</summary>
 Public Class ControlTests
     Private Shared Function Hosted(Of T As Control)(control As T) As T
         Dim host As New Form
@@ -19,6 +19,18 @@ Public Class ControlTests
         tools.Colorchooser1.Color = Color.Red
         Assert.Null(tools.action)
         tools.FindForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ATimeBoxOpensItsMenuOnARightClickOnly()
+        Dim box = Hosted(New TimeTextBox)
+        Dim press = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        press.Invoke(box, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Assert.False(box.ContextMenuStrip.Visible)
+        press.Invoke(box, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+        Assert.True(box.ContextMenuStrip.Visible)
+        box.ContextMenuStrip.Close()
+        box.FindForm.Close()
     End Sub
 
     <Fact>

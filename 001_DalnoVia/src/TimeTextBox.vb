@@ -46,9 +46,9 @@ Public Class TimeTextBox
         End If
     End Sub
 
-    Private Sub Me_MouseDown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MouseDown
-        ' The menu opens on any mouse button press, not only a right click.
-        CMenu.Show(MousePosition)
+    Private Sub Me_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
+        ' The menu opens on a right click; a left one places the caret or selects text.
+        If e.Button = MouseButtons.Right Then CMenu.Show(MousePosition)
     End Sub
 
 End Class
