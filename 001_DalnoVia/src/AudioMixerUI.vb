@@ -46,7 +46,7 @@ Public Class AudioMixerUI
 
     End Sub
 
-    Private Sub prout()
+    Private Sub AddChannelStrip()
         MixingDesk1.Add(New ChannelStrip)
     End Sub
 
@@ -125,9 +125,9 @@ Public Class AudioMixerUI
         If bypass Then Exit Sub
         ' An empty name is stored as "Untitled AudioMixer", but the text box keeps showing it
         ' empty.
-        Dim ss As String = IIf(TextBox1.Text = "", "Untitled AudioMixer", TextBox1.Text)
-        Device.Name = ss
-        RaiseEvent DeviceNameChanged(Device, ss)
+        Dim NewName As String = IIf(TextBox1.Text = "", "Untitled AudioMixer", TextBox1.Text)
+        Device.Name = NewName
+        RaiseEvent DeviceNameChanged(Device, NewName)
     End Sub
 
     Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
@@ -183,16 +183,16 @@ Public Class AudioMixerUI
         Dim g As Graphics = Graphics.FromImage(bm)
 
         'Draw axis
-        Dim pp As New Pen(New SolidBrush(Color.Black))
-        g.DrawLine(pp, GraphMargin, GraphMargin, GraphMargin, PictureBox1.Height - GraphMargin)
-        g.DrawLine(pp, GraphMargin, PictureBox1.Height - GraphMargin, PictureBox1.Width - GraphMargin, PictureBox1.Height - GraphMargin)
+        Dim AxisPen As New Pen(New SolidBrush(Color.Black))
+        g.DrawLine(AxisPen, GraphMargin, GraphMargin, GraphMargin, PictureBox1.Height - GraphMargin)
+        g.DrawLine(AxisPen, GraphMargin, PictureBox1.Height - GraphMargin, PictureBox1.Width - GraphMargin, PictureBox1.Height - GraphMargin)
 
-        Dim p As Font = New Font("Segoe UI", 9)
-        Dim pb As Font = New Font("Segoe UI", 9, FontStyle.Bold)
-        g.DrawString("Pan of inputs (Full left to full right)", p, New SolidBrush(Color.White), New PointF(10, PictureBox1.Height - GraphMargin))
+        Dim TextFont As Font = New Font("Segoe UI", 9)
+        Dim BoldFont As Font = New Font("Segoe UI", 9, FontStyle.Bold)
+        g.DrawString("Pan of inputs (Full left to full right)", TextFont, New SolidBrush(Color.White), New PointF(10, PictureBox1.Height - GraphMargin))
         ' With vertical text the string length runs along Y, so its measured Width is used to end
         ' it at the bottom edge.
-        g.DrawString("Out Channel Vol", p, New SolidBrush(Color.White), New PointF(0, PictureBox1.Height - g.MeasureString("Out Channel Vol", p).Width), New StringFormat(StringFormatFlags.DirectionVertical))
+        g.DrawString("Out Channel Vol", TextFont, New SolidBrush(Color.White), New PointF(0, PictureBox1.Height - g.MeasureString("Out Channel Vol", TextFont).Width), New StringFormat(StringFormatFlags.DirectionVertical))
         ' Legend entries start at x = 200 and advance by each measured label width plus 10.
         Dim offset As Integer = 200
 
@@ -201,16 +201,16 @@ Public Class AudioMixerUI
             Dim b As AudioMixer.OutputBandInfo = Device.OutputBandInfos(i)
             ' Spreads hues evenly around the circle. For example, 4 bands get 0, 90, 180 and 270.
             ' The value is always under 360 because i < Count.
-            Dim co As Color = GetRGB(i * 360 / Device.OutputBandInfos.Count, 0.7, 0.5)
-            Dim p2 As New Pen(co, 3)
+            Dim BandColor As Color = GetRGB(i * 360 / Device.OutputBandInfos.Count, 0.7, 0.5)
+            Dim BandPen As New Pen(BandColor, 3)
             ' Each band is drawn as a trapezoid: a rise from volume 0 at StartOfBand to 1 at
             ' StartOfPlateau, a flat plateau, then a fall to 0 at EndOfBand. A ramp is skipped
             ' when the plateau reaches that edge.
-            If b.StartOfPlateau > 0 Then g.DrawLine(p2, PositionPoint(Math.Max(Math.Min(1, b.StartOfBand), 0), PictureBox1.Width, False), PositionPoint(0, PictureBox1.Height, True), PositionPoint(b.StartOfPlateau, PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True))
-            g.DrawLine(p2, PositionPoint(Math.Max(Math.Min(1, b.StartOfPlateau), 0), PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True), PositionPoint(Math.Max(Math.Min(1, b.EndOfPlateau), 0), PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True))
-            If b.EndOfPlateau < 1 Then g.DrawLine(p2, PositionPoint(b.EndOfPlateau, PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True), PositionPoint(Math.Max(Math.Min(1, b.EndOfBand), 0), PictureBox1.Width, False), PositionPoint(0, PictureBox1.Height, True))
-            g.DrawString("Output " & i + 1, pb, New SolidBrush(co), New PointF(offset, PictureBox1.Height - GraphMargin))
-            offset += g.MeasureString("Output " & i + 1, pb).Width + 10
+            If b.StartOfPlateau > 0 Then g.DrawLine(BandPen, PositionPoint(Math.Max(Math.Min(1, b.StartOfBand), 0), PictureBox1.Width, False), PositionPoint(0, PictureBox1.Height, True), PositionPoint(b.StartOfPlateau, PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True))
+            g.DrawLine(BandPen, PositionPoint(Math.Max(Math.Min(1, b.StartOfPlateau), 0), PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True), PositionPoint(Math.Max(Math.Min(1, b.EndOfPlateau), 0), PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True))
+            If b.EndOfPlateau < 1 Then g.DrawLine(BandPen, PositionPoint(b.EndOfPlateau, PictureBox1.Width, False), PositionPoint(1, PictureBox1.Height, True), PositionPoint(Math.Max(Math.Min(1, b.EndOfBand), 0), PictureBox1.Width, False), PositionPoint(0, PictureBox1.Height, True))
+            g.DrawString("Output " & i + 1, BoldFont, New SolidBrush(BandColor), New PointF(offset, PictureBox1.Height - GraphMargin))
+            offset += g.MeasureString("Output " & i + 1, BoldFont).Width + 10
         Next
 
         g.Dispose()
@@ -240,15 +240,15 @@ Public Class AudioMixerUI
     End Function
 
     ''' <summary>
-    ''' Maps 0..1 into the area inside the 15 px margins. opposite flips it for Y because screen Y
-    ''' grows downward. With a height of 149, 1 maps to 15 (top) and 0 maps to 134, which is the
-    ''' x-axis line. The 15 and 30 must stay equal to GraphMargin and twice GraphMargin.
+    ''' Maps 0..1 into the area inside the GraphMargin margins. opposite flips it for Y because
+    ''' screen Y grows downward. With a height of 149, 1 maps to 15 (top) and 0 maps to 134, which
+    ''' is the x-axis line.
     ''' </summary>
     Public Function PositionPoint(percentage As Single, maxvalue As Integer, Optional ByVal opposite As Boolean = False) As Integer
         If opposite Then
-            Return ((maxvalue - 30) * (1 - percentage)) + 15
+            Return ((maxvalue - 2 * GraphMargin) * (1 - percentage)) + GraphMargin
         Else
-            Return ((maxvalue - 30) * percentage) + 15
+            Return ((maxvalue - 2 * GraphMargin) * percentage) + GraphMargin
         End If
     End Function
 

@@ -396,7 +396,6 @@ Public Class DeviceConnector
             Next
 
             XPos = 100
-            Dim ActualDO_ As DisplayedObject = DO_
 
             DO_.Position = New Point(XPos, YPos(0))
             YPos(0) += DO_.Size.Height + 20

@@ -338,8 +338,8 @@ Public Class EventListView
                             item.SubItems(column.Index).Text = "<None>"
                         End If
                     Else
-                        If Convert.ChangeType(item.Tag, item.Tag.GetType).Device IsNot Nothing Then
-                            item.SubItems(column.Index).Text = Convert.ChangeType(item.Tag, item.Tag.GetType).Device.Name
+                        If item.Tag.Device IsNot Nothing Then
+                            item.SubItems(column.Index).Text = item.Tag.Device.Name
                         Else
                             item.SubItems(column.Index).Text = ""
                         End If

@@ -430,7 +430,7 @@ Public Class EventListViewer : Inherits Panel : Implements IInterfaceSystemCompo
                     If TypeOf Obj IsNot Evt AndAlso Obj.GetType.GetProperty("Device") IsNot Nothing Then
                         ' Event rows leave this cell empty, and so does an action without a
                         ' device.
-                        If Convert.ChangeType(Obj, Obj.GetType).Device IsNot Nothing Then GlobalGfx.DrawString(Convert.ChangeType(Obj, Obj.GetType).Device.Name, ActionFont, brushtext, New PointF(TextX, TextY))
+                        If Obj.Device IsNot Nothing Then GlobalGfx.DrawString(Obj.Device.Name, ActionFont, brushtext, New PointF(TextX, TextY))
                     End If
                 Case ColumnsTypes.PreRoll
                     If PlayingInstance IsNot Nothing AndAlso PlayingInstance.Status(LastEngineUpdate.TimeOfReport) = EventPlayingInstance.StatusOfPlaying.InPreRoll Then

@@ -108,17 +108,17 @@ Public Class Fader
 
             gfx.FillRectangle(backbrush, 0, 0, bmp.Width, bmp.Height)
 
-            Dim fead As New Font("Segoe UI", 6)
+            Dim ScaleFont As New Font("Segoe UI", 6)
             Dim txtbrush As New SolidBrush(Color.White)
             Dim callscol As New Pen(Color.White)
             For Each dbval In GetFaderIndications()
                 Dim ypos As Integer = TopBottomBounds + (dBToPx(dbval) * (Me.Height - 2 * TopBottomBounds))
                 ' InfiniteValue is a marker for the bottom of the scale and is labelled "-∞".
                 Dim txt As String = IIf(dbval <> InfiniteValue, CStr(dbval), "-∞")
-                Dim stringSize As SizeF = gfx.MeasureString(txt, fead)
+                Dim stringSize As SizeF = gfx.MeasureString(txt, ScaleFont)
                 ' Positive marks shift their label left by 2 + dB/2 px, and their tick starts dB
                 ' px further left.
-                gfx.DrawString(txt, fead, txtbrush, New Point(IIf(dbval >= 0, xoffsetfader - 2 - dbval / 2, xoffsetfader) - stringSize.Width, ypos - stringSize.Height / 2))
+                gfx.DrawString(txt, ScaleFont, txtbrush, New Point(IIf(dbval >= 0, xoffsetfader - 2 - dbval / 2, xoffsetfader) - stringSize.Width, ypos - stringSize.Height / 2))
                 gfx.DrawLine(callscol, IIf(dbval >= 0, xoffsetfader - dbval, xoffsetfader), ypos, xoffsetfader + 6, ypos)
             Next
 
@@ -177,7 +177,7 @@ Public Class Fader
         Next
     End Sub
 
-    Private Function ITXO(i As Integer)
+    Private Function IndexToXOffset(i As Integer)
         Return i + xoffsetfader + 13
     End Function
 
@@ -244,9 +244,9 @@ Public Class Fader
         If (newpos = posfadery) Then Return
         posfadery = newpos
         RefreshInterface()
-        Dim interm = dBToGain(PxTodB(posfadery))
-        RaiseEvent ValueChanged(Me, interm)
-        If (RelatedObject IsNot Nothing) Then RelatedObject.SetValue(interm)
+        Dim gain = dBToGain(PxTodB(posfadery))
+        RaiseEvent ValueChanged(Me, gain)
+        If (RelatedObject IsNot Nothing) Then RelatedObject.SetValue(gain)
     End Sub
 
     ''' <summary>

@@ -132,13 +132,13 @@ Partial Public Class Main
         ProjectManagement.SaveProjectAs()
     End Sub
     Private Sub SaveAsTemplateToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles SaveAsTemplateToolStripMenuItem1.Click
-        Dim a = InputBox("Under which name do you want to save this item?", "Save as Template")
-        If a <> "" Then
+        Dim TemplateName = InputBox("Under which name do you want to save this item?", "Save as Template")
+        If TemplateName <> "" Then
             'Remember project path
-            Dim p = MainProject.OpenedProject.FilePath
-            ProjectManagement.SaveProjectToFile(My.Settings.AppFolder + "Templates\Projects/" + a + ".alb")
+            Dim ProjectPath = MainProject.OpenedProject.FilePath
+            ProjectManagement.SaveProjectToFile(My.Settings.AppFolder + "Templates\Projects/" + TemplateName + ".alb")
             'Replace project path
-            MainProject.OpenedProject.FilePath = p
+            MainProject.OpenedProject.FilePath = ProjectPath
         End If
     End Sub
 
@@ -313,8 +313,8 @@ Partial Public Class Main
     End Sub
 
     Private Sub ReachToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReachToolStripMenuItem.Click
-        Dim RR As New reach
-        RR.ShowDialog()
+        Dim ReachDialog As New reach
+        ReachDialog.ShowDialog()
     End Sub
 
 #End Region
@@ -329,19 +329,19 @@ Partial Public Class Main
     End Sub
 
     Private Sub NewToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles NewToolStripMenuItem1.Click
-        Dim ls = InputBox("Name of the new Event List ?")
-        If ls <> "" Then
+        Dim NewName = InputBox("Name of the new Event List ?")
+        If NewName <> "" Then
             Dim l As New EvtList
-            l.Name = ls
+            l.Name = NewName
             MainProject.OpenedProject.EventLists.Add(l)
             SelectEventList(l)
         End If
     End Sub
 
     Private Sub RenameToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RenameToolStripMenuItem.Click
-        Dim ls = InputBox("How do you want to rename this Event List ?")
-        If ls <> "" Then
-            EventListViewer1.StartEventList.Name = ls
+        Dim NewName = InputBox("How do you want to rename this Event List ?")
+        If NewName <> "" Then
+            EventListViewer1.StartEventList.Name = NewName
             SelectEventList(EventListViewer1.StartEventList)
         End If
     End Sub
@@ -358,10 +358,10 @@ Partial Public Class Main
         SelectEventList(0)
     End Sub
     Private Sub DuplicateToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DuplicateToolStripMenuItem1.Click
-        Dim ls = Clone(EventListViewer1.StartEventList)
-        ls.Name = ls.Name + " - Copy"
-        MainProject.OpenedProject.EventLists.Add(ls)
-        SelectEventList(ls)
+        Dim copy = Clone(EventListViewer1.StartEventList)
+        copy.Name = copy.Name + " - Copy"
+        MainProject.OpenedProject.EventLists.Add(copy)
+        SelectEventList(copy)
     End Sub
     Private Sub ExportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportToolStripMenuItem.Click
         Dim sfd As New SaveFileDialog With {.Title = "Export Event List", .Filter = My.Settings.SoftwareName + " Event Lists|*.alb", .FileName = EventListViewer1.StartEventList.Name}
@@ -378,16 +378,16 @@ Partial Public Class Main
         SelectEventList(list)
     End Sub
     Private Sub SaveAsTemplateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsTemplateToolStripMenuItem.Click
-        Dim a = InputBox("Under which name do you want to save this item?", "Save as Template")
-        If a <> "" Then ProjectManagement.SaveObject(EventListViewer1.StartEventList, My.Settings.AppFolder + "Templates\EventLists\" + a + ".alb")
+        Dim TemplateName = InputBox("Under which name do you want to save this item?", "Save as Template")
+        If TemplateName <> "" Then ProjectManagement.SaveObject(EventListViewer1.StartEventList, My.Settings.AppFolder + "Templates\EventLists\" + TemplateName + ".alb")
     End Sub
     Private Sub OpenTemplateToolStripMenuItem_DropDownOpened(sender As Object, e As EventArgs) Handles OpenTemplateToolStripMenuItem.DropDownOpened
         LoadTemplatesTo(My.Settings.AppFolder + "Templates\EventLists", OpenTemplateToolStripMenuItem.DropDownItems, Sub(item, args) ImportEventList(item.Tag), 0)
     End Sub
     Private Sub EditEventsListsOrderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditEventsListsOrderToolStripMenuItem.Click
-        Dim oe = New ordereditor(MainProject.OpenedProject.EventLists)
-        oe.ShowDialog()
-        MainProject.OpenedProject.EventLists = oe.InitialList
+        Dim ed = New ordereditor(MainProject.OpenedProject.EventLists)
+        ed.ShowDialog()
+        MainProject.OpenedProject.EventLists = ed.InitialList
     End Sub
     Private Sub DefineAsTheStarterListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DefineAsTheStarterListToolStripMenuItem.Click
         MainProject.OpenedProject.StartEventList = EventListViewer1.StartEventList
@@ -643,18 +643,17 @@ Partial Public Class Main
                 End If
                 Old = LocationTsmi.Text
 
-                Dim z As New ToolStripMenuItem With {
+                Dim FoundItem As New ToolStripMenuItem With {
                     .Tag = L.Item,
                     .Text = "          " & L.Item.Text,
                     .Enabled = L.Item.Enabled
                 }
 
-                Dim ZZ = z
-                LoadCopyOfDropDown(L.Item, ZZ)
-                OutputList.Add(ZZ)
+                LoadCopyOfDropDown(L.Item, FoundItem)
+                OutputList.Add(FoundItem)
 
-                AddHandler ZZ.Click, AddressOf SearchInMenusToolStripMenuItem_MouseClick
-                AddHandler ZZ.MouseEnter, AddressOf SearchInMenusToolStripMenuItem_MouseEnter
+                AddHandler FoundItem.Click, AddressOf SearchInMenusToolStripMenuItem_MouseClick
+                AddHandler FoundItem.MouseEnter, AddressOf SearchInMenusToolStripMenuItem_MouseEnter
             Next
             HelpToolStripMenuItem.DropDownItems.AddRange(OutputList.ToArray)
         Else
@@ -674,18 +673,17 @@ Partial Public Class Main
                 End If
                 Old = LocationTsmi.Text
 
-                Dim z As New ToolStripMenuItem With {
+                Dim FoundItem As New ToolStripMenuItem With {
                     .Tag = L.Item,
                     .Text = "          " & L.Item.Text,
                     .Enabled = L.Item.Enabled
                 }
 
-                Dim ZZ = z
-                LoadCopyOfDropDown(L.Item, ZZ)
-                OutputList.Add(ZZ)
+                LoadCopyOfDropDown(L.Item, FoundItem)
+                OutputList.Add(FoundItem)
 
-                AddHandler ZZ.Click, AddressOf SearchInMenusToolStripMenuItem_MouseClick
-                AddHandler ZZ.MouseEnter, AddressOf SearchInMenusToolStripMenuItem_MouseEnter
+                AddHandler FoundItem.Click, AddressOf SearchInMenusToolStripMenuItem_MouseClick
+                AddHandler FoundItem.MouseEnter, AddressOf SearchInMenusToolStripMenuItem_MouseEnter
             Next
             HelpToolStripMenuItem.DropDownItems.AddRange(OutputList.ToArray)
         End If

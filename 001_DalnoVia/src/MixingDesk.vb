@@ -54,7 +54,7 @@ Partial Public Class MixingDesk
 
     Dim ScrollBar As HScrollBar = Nothing
     Dim lastoffsetpos As Integer = 0
-    Public Sub Me_Resizd(sender As Object, e As EventArgs) Handles Me.Resize
+    Public Sub Me_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If ChannelList Is Nothing Then Exit Sub
         If Not ChannelList Is Nothing Then
             If ChannelList.Count = 0 Then Exit Sub

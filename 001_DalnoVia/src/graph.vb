@@ -71,14 +71,14 @@ Public Class graph
         Try
             ' A zero width or height makes this constructor throw, so a minimized control just
             ' skips the redraw.
-            Dim nmp As New Bitmap(PictureBox1.Width, PictureBox1.Height)
-            Dim nmg As Graphics = Graphics.FromImage(nmp)
+            Dim bmp As New Bitmap(PictureBox1.Width, PictureBox1.Height)
+            Dim gfx As Graphics = Graphics.FromImage(bmp)
             Dim pen As New Pen(GraphColor)
             Dim brush As New SolidBrush(BackColor)
             Dim textbrush As New SolidBrush(TextsColor)
             Dim penGrad As New Pen(ColorOfGradiations)
 
-            nmg.FillRectangle(brush, 0, 0, nmp.Width, nmp.Height)
+            gfx.FillRectangle(brush, 0, 0, bmp.Width, bmp.Height)
             ' If the range is zero, CInt fails on the infinite result and the catch below skips
             ' this rebuild.
             Dim range As Integer = ScaleEnd - ScaleStart
@@ -86,7 +86,7 @@ Public Class graph
                 If i < recentvalues.Count Then
                     ' Newest value sits at the right edge, one pixel column per value. Example:
                     ' scale 0-100, value 25, height 200 gives a bar from y=150 down.
-                    nmg.DrawLine(pen, PictureBox1.Width - i, CInt(PictureBox1.Height - CDbl(((recentvalues(recentvalues.Count - 1 - i) - ScaleStart) / range)) * PictureBox1.Height), PictureBox1.Width - i, PictureBox1.Height)
+                    gfx.DrawLine(pen, PictureBox1.Width - i, CInt(PictureBox1.Height - CDbl(((recentvalues(recentvalues.Count - 1 - i) - ScaleStart) / range)) * PictureBox1.Height), PictureBox1.Width - i, PictureBox1.Height)
                 Else
                     Exit For
                 End If
@@ -100,24 +100,24 @@ Public Class graph
                 Dim remainingSeconds As Double = PictureBox1.Width - minutes * 60
                 textGraph += " - last " & minutes & ":" & IIf(remainingSeconds < 10, "0", "") & remainingSeconds
             End If
-            nmg.DrawString(textGraph, New Font("Segoe UI", 8), textbrush, (PictureBox1.Width - 2) - (nmg.MeasureString(textGraph, New Font("Segoe UI", 8))).Width, 2)
+            gfx.DrawString(textGraph, New Font("Segoe UI", 8), textbrush, (PictureBox1.Width - 2) - (gfx.MeasureString(textGraph, New Font("Segoe UI", 8))).Width, 2)
 
             'top left upper value
-            nmg.DrawString(ScaleEnd, New Font("Segoe UI", 12), textbrush, 2, 2)
-            nmg.DrawString(ScaleStart, New Font("Segoe UI", 12), textbrush, 2, PictureBox1.Height - 2 - 20)
+            gfx.DrawString(ScaleEnd, New Font("Segoe UI", 12), textbrush, 2, 2)
+            gfx.DrawString(ScaleStart, New Font("Segoe UI", 12), textbrush, 2, PictureBox1.Height - 2 - 20)
 
             For gradiation As Integer = 1 To NumberOfGradiations ' draw gradiation
                 ' With range 100 and 9 gradiations, the first line sits at Height/9 labelled 88.
-                nmg.DrawString(Math.Floor(ScaleEnd - (range * gradiation / NumberOfGradiations)), New Font("Segoe UI", 12), textbrush, 2, CSng(PictureBox1.Height * gradiation / NumberOfGradiations))
-                nmg.DrawLine(penGrad, 0, CInt(PictureBox1.Height * gradiation / NumberOfGradiations), PictureBox1.Width, CInt(PictureBox1.Height * gradiation / NumberOfGradiations))
+                gfx.DrawString(Math.Floor(ScaleEnd - (range * gradiation / NumberOfGradiations)), New Font("Segoe UI", 12), textbrush, 2, CSng(PictureBox1.Height * gradiation / NumberOfGradiations))
+                gfx.DrawLine(penGrad, 0, CInt(PictureBox1.Height * gradiation / NumberOfGradiations), PictureBox1.Width, CInt(PictureBox1.Height * gradiation / NumberOfGradiations))
             Next
 
             ' Each rebuild allocates a new bitmap, so the old one is disposed here.
             If PictureBox1.Image IsNot Nothing Then
                 PictureBox1.Image.Dispose()
             End If
-            PictureBox1.Image = nmp
-            nmg.Dispose()
+            PictureBox1.Image = bmp
+            gfx.Dispose()
         Catch
             Debug.WriteLine("builderror")
         End Try

@@ -59,31 +59,31 @@ Imports System.ComponentModel
         If DeviceType = "" Or DeviceType = "all" Then
             Me.ContextMenuStrip1.Show(MousePosition)
         Else
-            am(DeviceType)
+            CreateDevice(DeviceType)
         End If
     End Sub
     Sub newdevicefromcmenu(ByVal sender As Object, ByVal e As EventArgs)
         ' Menu text is the singular name, mapped back to a filter.
-        am(Utility.Utils.DeviceNameToFilter(sender.Text))
+        CreateDevice(Utility.Utils.DeviceNameToFilter(sender.Text))
     End Sub
-    Sub am(type As String)
-        Dim s As Object
+    Sub CreateDevice(type As String)
+        Dim created As Object
         Select Case type
             Case "audioplayer"
-                s = New AudioPlayer()
+                created = New AudioPlayer()
             Case "audiooutput"
-                s = New AudioOutput()
+                created = New AudioOutput()
             ' Unknown types fall back to an audio player.
             Case Else
-                s = New AudioPlayer
+                created = New AudioPlayer
         End Select
 
-        ' s is Object, so ShowConfigurationWindow is late-bound; the editor opens before the event
-        ' is raised.
+        ' created is Object, so ShowConfigurationWindow is late-bound; the editor opens before the
+        ' event is raised.
         If Main.ShowEditorsWhenAddedToolStripMenuItem.Checked Then
-            s.ShowConfigurationWindow()
+            created.ShowConfigurationWindow()
         End If
-        RaiseEvent NewDeviceCreated(s)
+        RaiseEvent NewDeviceCreated(created)
     End Sub
 
 End Class

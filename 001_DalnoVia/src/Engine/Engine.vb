@@ -124,8 +124,7 @@ Module Engine
 
         'Run actions
         If dueaction IsNot Nothing Then
-            ' ChangeType returns Object, so Play is resolved late-bound at run time.
-            Convert.ChangeType(dueaction.Action, dueaction.Action.GetType).Play()
+            dueaction.Action.Play()
         End If
 
         'Run custom events
@@ -263,20 +262,20 @@ Module Engine
     Public JustFinishedEvents As New List(Of EventPlayingInstance)
 
     Public Function WhatsHappening() As EngineStatus
-        Dim nes As New EngineStatus
-        nes.TimeOfReport = WhatTimeIsIt
+        Dim report As New EngineStatus
+        report.TimeOfReport = WhatTimeIsIt
         ' EventLoopers is shared by reference. Playing events are copied one by one, and the
         ' instances finished since the last report are handed over and leave the engine's list,
         ' so each is reported once, in the same report as the playing ones.
-        nes.EventLoopers = EventLoopers
+        report.EventLoopers = EventLoopers
         SyncLock QueuesLock
             For Each eventinstance In PlayingEvents
-                nes.EventsPlaying.Add(eventinstance)
+                report.EventsPlaying.Add(eventinstance)
             Next
-            nes.JustFinishedEvents = JustFinishedEvents.ToList
+            report.JustFinishedEvents = JustFinishedEvents.ToList
             JustFinishedEvents.Clear()
         End SyncLock
-        Return nes
+        Return report
     End Function
 
     Public Function GetLoopStatusForEvent(Evt As EventPlayingInstance) As EventLooper
@@ -365,8 +364,7 @@ Module Engine
     Sub ManageEventLoops(EPI As EventPlayingInstance, timebase As ULong)
         Dim l = GetLoopStatusForEvent(EPI)
         If l Is Nothing Then Exit Sub
-        Dim a = l.NextLoop
-        If a = True Then
+        If l.NextLoop Then
             Play(EPI.Evt, True, l)
         Else
             l.Terminate()

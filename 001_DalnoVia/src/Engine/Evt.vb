@@ -237,8 +237,7 @@ Public Class Evt
         Dim timebase As ULong = Engine.WhatTimeIsIt
         MergeAllCuesInAllCues()
         For Each action In Actions
-            Dim actionTyped = Convert.ChangeType(action, action.GetType)
-            actionTyped.Preload()
+            action.Preload()
         Next
         Status = EventStatus.Preloaded
         RaiseEvent Preloaded(Me, timebase)

@@ -287,16 +287,16 @@ Module Utils
 
     Public Function Clone(Evt As Evt, Optional ListLinks As List(Of EventLink) = Nothing) As Evt
         Dim result As New Evt
-        Dim IsExternalCast = False
+        Dim IsExternalCall = False
         If ListLinks Is Nothing Then
             ListLinks = New List(Of EventLink)
-            IsExternalCast = True
+            IsExternalCall = True
         End If
         CopyAll(Evt, result, ListLinks)
 
         ' A standalone clone keeps pointing at the original's parent. When called from CopyAll
         ' with a shared list, Clone(EvtList) resolves the links afterwards.
-        If IsExternalCast Then
+        If IsExternalCall Then
             For Each Link As EventLink In ListLinks
                 If Link.LinkType = EventLink.LinkTypes.Parent Then result.Parent = Link.OriginalIsLinkedTo
             Next
@@ -309,13 +309,11 @@ Module Utils
         ' The copy is built from the action's runtime type through its parameterless constructor.
         ' Links are not passed to CopyAll, so Parent is set here only for a standalone clone, and
         ' CopyAll sets it to the new owner for list items.
-        Dim tp As Type = Type.GetType(Action.GetType.ToString)
-        Dim toconvert As Object = Convert.ChangeType(Action, tp)
-        Dim result As Object = Activator.CreateInstance(tp)
+        Dim result As Object = Activator.CreateInstance(Action.GetType)
 
-        CopyAll(CType(toconvert, Object), CType(result, Object), Nothing)
+        CopyAll(Action, result, Nothing)
         If ListLinks Is Nothing Then
-            result.Parent = toconvert.Parent
+            result.Parent = Action.Parent
         End If
 
         Return result
@@ -446,11 +444,11 @@ Module Utils
         For Each evtlist As EvtList In MainProject.OpenedProject.EventLists
             For Each evt As Evt In evtlist.Events
                 For Each act In evt.Actions
-                    Dim conv As Object = Convert.ChangeType(act, act.GetType)
+                    Dim LateBoundAct As Object = act
                     ' Late-bound: only action types that have a Device member are looked at.
-                    If act.GetType.GetProperty("Device") IsNot Nothing AndAlso CType(conv, Object).Device IsNot Nothing Then
-                        If CType(conv, Object).Device Is device Then
-                            result.Add(New Actions.LocatedAction(conv, evt, evtlist))
+                    If act.GetType.GetProperty("Device") IsNot Nothing AndAlso LateBoundAct.Device IsNot Nothing Then
+                        If LateBoundAct.Device Is device Then
+                            result.Add(New Actions.LocatedAction(LateBoundAct, evt, evtlist))
                         End If
                     End If
                 Next

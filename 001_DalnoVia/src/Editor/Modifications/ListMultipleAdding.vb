@@ -10,15 +10,15 @@ Public Class ListMultipleAdding
         Me.OccuredAt = Now
 
         ' Precalculating the indices
-        Dim h
+        Dim NextIndex
         ' Without given indices, the items go after the current end. A list of 3 given 2 new items
         ' gets indices 3 and 4.
         If Me.ObjectIndex Is Nothing Then
             Me.ObjectIndex = New List(Of Integer)
-            h = Me.OnObject.Count
+            NextIndex = Me.OnObject.Count
             For Each i In Me.ObjectToAdd
-                Me.ObjectIndex.Add(h)
-                h += 1
+                Me.ObjectIndex.Add(NextIndex)
+                NextIndex += 1
             Next
         End If
 
