@@ -153,7 +153,7 @@ Public Class EventListView
         End Select
     End Sub
 
-    Private Sub XListView1_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseWheel
+    Private Sub Me_MouseWheel(sender As Object, e As MouseEventArgs) Handles Me.MouseWheel
         If e.Delta <> 0 Then ScrollEventRaiser()
     End Sub
 
@@ -165,7 +165,7 @@ Public Class EventListView
 
     ''' <summary>
     ''' These strings are the column tags read from settings. They must match the literals in
-    ''' RefreshLVI and Me_MouseClick.
+    ''' RefreshLVI and Me_MouseDown.
     ''' </summary>
     Structure ColumnsTypes
         Const ObjName As String = "name"
@@ -527,7 +527,7 @@ Public Class EventListView
         RaiseEvent Scrolled()
     End Sub
 
-    Private Async Sub Me_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
+    Private Async Sub Me_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
         If Me.AllowEdition = False Then Exit Sub
         ' A press while an editor is open only closes that editor.
         If Me.editor IsNot Nothing Then

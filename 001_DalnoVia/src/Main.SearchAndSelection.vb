@@ -135,7 +135,7 @@ Partial Public Class Main
 #End Region
 
 #Region "Picked Element Selected"
-    Private Sub EventListviewer1_SelectedIndexChanged(SelectedNow As List(Of Object)) Handles EventListViewer1.SelectedObjectsChanged
+    Private Sub EventListViewer1_SelectedObjectsChanged(SelectedNow As List(Of Object)) Handles EventListViewer1.SelectedObjectsChanged
         For Each i As ToolStripMenuItem In {CutToolStripMenuItem, CopyToolStripMenuItem, PasteToolStripMenuItem, EditSelectedElementToolStripMenuItem, DuplicateElementToolStripMenuItem, DuplicateElementAsReferenceToolStripMenuItem, DeleteElementToolStripMenuItem}
             i.Enabled = SelectedNow.Count > 0
         Next

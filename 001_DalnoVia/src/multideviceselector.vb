@@ -95,7 +95,7 @@ Public Class multideviceselector
     ''' <summary>
     ''' Wired to ItemChecked, not a combo box.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListView1.ItemChecked
+    Private Sub ListView1_ItemChecked(sender As Object, e As EventArgs) Handles ListView1.ItemChecked
         RaiseEvent DeviceChanged(Me.SelectedDevice)
     End Sub
     Private Sub Newdevice1_NewDeviceCreated(ByVal device As Device) Handles Newdevice1.NewDeviceCreated
