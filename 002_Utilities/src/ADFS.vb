@@ -31,14 +31,14 @@ Public Class ADFS
 
     Public Sub Load()
         Properties.Clear()
-        Dim Temp As String()
+        Dim Lines As String()
         Try
-            Temp = File.ReadAllLines(Path)
+            Lines = File.ReadAllLines(Path)
         Catch ex As Exception
             Throw New Exception("Error reading file " + Path + vbCrLf + ex.GetType.ToString)
         End Try
 
-        LoadFromText(Temp)
+        LoadFromText(Lines)
 
         Status = DifferentStatus.Saved
     End Sub
@@ -48,30 +48,30 @@ Public Class ADFS
     End Sub
 
     Public Sub LoadFromText(values As String())
-        For Each Val As String In values
+        For Each TextLine As String In values
             ' Only the first "=" separates name from value and the rest is rejoined, so "a=b=c"
             ' gives name "a" and value "b=c". Lines without "=" are skipped.
-            Dim Temp As String() = Val.ToString.Split("=")
-            If Temp.Count = 2 Then
-                Properties.Add(New OneData(Temp(0), Temp(1)))
-            ElseIf Temp.Count > 2 Then
-                Dim SA As String = ""
-                For i = 1 To Temp.Count - 1
-                    SA += Temp(i)
-                    If i < Temp.Count - 1 Then SA += "="
+            Dim Parts As String() = TextLine.Split("=")
+            If Parts.Count = 2 Then
+                Properties.Add(New OneData(Parts(0), Parts(1)))
+            ElseIf Parts.Count > 2 Then
+                Dim JoinedValue As String = ""
+                For i = 1 To Parts.Count - 1
+                    JoinedValue += Parts(i)
+                    If i < Parts.Count - 1 Then JoinedValue += "="
                 Next
-                Properties.Add(New OneData(Temp(0), SA))
+                Properties.Add(New OneData(Parts(0), JoinedValue))
             End If
         Next
     End Sub
 
     Public Function SerializeProperties() As String
-        Dim Temp As String = ""
+        Dim Serialized As String = ""
         For Each Prop In Properties
-            If Temp <> "" Then Temp += vbCrLf
-            Temp += Prop.Name + "=" + Prop.Value
+            If Serialized <> "" Then Serialized += vbCrLf
+            Serialized += Prop.Name + "=" + Prop.Value
         Next
-        Return Temp
+        Return Serialized
     End Function
     Private Sub WriteDataToFile(FileName As String, data As String)
         Try
@@ -85,34 +85,29 @@ Public Class ADFS
     End Sub
 
     Public Sub Save()
-        Dim Temp As String
-
-        Temp = SerializeProperties()
-
-        WriteDataToFile(Path, Temp)
+        WriteDataToFile(Path, SerializeProperties())
 
         Status = DifferentStatus.Saved
     End Sub
 
     Public Function SaveBackup() As String
-        Dim Temp As String = ""
+        Dim BackupBase As String = ""
         Dim ext As String = ""
         ' For example, "app.ini" becomes "app-backup1.ini", or "app-backup2.ini" if that already
         ' exists. A file name with no dot (in a folder that may hold one) gets "-backup1" appended.
         If InStrRev(Path, ".") <= Math.Max(InStrRev(Path, "\"), InStrRev(Path, "/")) Then
-            Temp = Path + "-backup"
+            BackupBase = Path + "-backup"
         Else
-            Temp = Mid(Path, 1, InStrRev(Path, ".") - 1) + "-backup"
+            BackupBase = Mid(Path, 1, InStrRev(Path, ".") - 1) + "-backup"
             ext = Mid(Path, InStrRev(Path, "."))
         End If
         Dim I As Integer = 1
-        While File.Exists(Temp & I & ext)
+        While File.Exists(BackupBase & I & ext)
             I += 1
         End While
-        Dim SA As String = SerializeProperties()
-        WriteDataToFile(Temp & I & ext, SA)
+        WriteDataToFile(BackupBase & I & ext, SerializeProperties())
 
-        Return Temp & I & ext
+        Return BackupBase & I & ext
     End Function
 
     Public Sub Clear()
